@@ -1,0 +1,71 @@
+Imports System.IO.IsolatedStorage
+Imports System.IO
+Imports Microsoft.Win32
+Imports System.ComponentModel
+
+Imports System.Drawing.Printing
+Imports System.Media
+Imports System.Threading.Thread
+
+
+Partial Public Class FormMain
+	Inherits System.Windows.Forms.Form
+
+    'Declare Variables valid to the application
+    Dim Version As String = "410"   'app version
+
+    'Global Variables
+    Dim StringNumber As Single = 1
+    Dim InstType As String = "a"
+    Dim DisableBox As Boolean = False
+
+    'For demo message
+    Dim EndZ As Single = 0
+
+    'Alternate play
+    Dim NumberOfRepeats As Single = 0
+    ''' <summary>
+    ''' Assigning the text "0" to a Single relies on implicit conversion, which compiles only with
+    ''' Option Strict Off. The conversion happens at run time and yields 0.
+    ''' </summary>
+    Dim Repeats As Single = "0"
+    Dim RepeatTest As String = ""
+    Dim Num As Boolean = False
+    Dim SelectedItem As String = "0"
+    Dim StopPlaying As Single = 0
+
+    'MsgBoxes to alert user to potential errors
+    Dim msga As String = "Unknown tablature has been loaded, select OK to open the tablature in read only mode"
+    ''' <summary>
+    ''' Dim at class level makes these message fields Private to FormMain, and each form instance
+    ''' holds its own copy. Another form that needs the same wording cannot read them from here.
+    ''' </summary>
+    Dim msgb As String = "You must select a string number for this tablature to complete the upgrade"
+    Dim msgc As String = "You must select your number of strings to add a staff"
+    Dim msgd As String = "You must select your number of strings to add a divider"
+    Dim msge As String = "Your tablature file has been upgraded to the latest version"
+    Dim msgf As String = "Place the cursor on the top line of the staff you want to add the divider to"
+    Dim msgg As String = "You must select your number of strings before removing a divider"
+    Dim msgh As String = "Your tablature file has been upgraded to the latest version with a new name"
+    Dim msgi As String = "You can not remove the first line of the tablature"
+    Dim msgj As String = "Your tablature file has not been upgraded"
+    Dim msgk As String = "You can not remove any line of the tablature staff"
+    Dim msgl As String = "You can not add any lines to the tablature staff"
+    Dim msgm As String = "You must enter a number"
+    Dim msgn As String = "You can not remove the first or last divider"
+
+    ''' <summary>
+    ''' The control fields below have no initializer, so they stay Nothing until something assigns
+    ''' them. Any setup that touches a control must therefore come after the InitializeComponent
+    ''' call.
+    ''' </summary>
+    Public Sub New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call.
+
+    End Sub
+
+End Class

@@ -1,0 +1,160 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Public Class FormMain
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        ' Try/Finally makes sure the base form's Dispose still runs even if disposing the
+        ' component container throws.
+        Try
+            ' components stays Nothing when the designer placed no component that needs the
+            ' container. disposing is False when called from the finalizer, where other managed
+            ' objects must not be touched.
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    ''' <summary>
+    ''' WithEvents lets handlers attach through Handles clauses, and assigning a new control to one
+    ''' of these fields moves those handlers to the new control. Friend makes the controls reachable
+    ''' from any code in the same assembly.
+    ''' </summary>
+    Friend WithEvents TabTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FourStringBTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents EditToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddScaleToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddScaleToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PipeTxtBox As System.Windows.Forms.TextBox
+    Friend WithEvents SetupToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StringsLbl As System.Windows.Forms.Label
+    Friend WithEvents SixStringGTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
+    Friend WithEvents PrintToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PageSetupDialog1 As System.Windows.Forms.PageSetupDialog
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents PrintPreviewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SelectAllToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CopyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SpaceTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents AddWhiteSpaceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LineTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents ChangeLbl As System.Windows.Forms.Label
+    Friend WithEvents RemoveTablatureDividerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DashTxtBox As System.Windows.Forms.TextBox
+    Friend WithEvents FiveStringBTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents SevenStringGTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents TwelveStringGTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents RegisterToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents SaveAsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FileNameLbl As System.Windows.Forms.Label
+    Friend WithEvents RemoveLineToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StringNumTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents btnAltPlay As System.Windows.Forms.Button
+    Friend WithEvents btnStop As System.Windows.Forms.Button
+    Friend WithEvents BassToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FourToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FiveToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SixToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SevenToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EightToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TwelveToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GuitarToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SixToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SevenToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EightToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TwelveToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EightStringGTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents TwelveStringBTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents EightStringBTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents SevenStringBTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents SixStringBTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxSpace As System.Windows.Forms.TextBox
+    Friend WithEvents VerTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents FixStaffTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents BassNotesTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents GuitarNotesTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents TempTextBox As System.Windows.Forms.TextBox
+
+#Region "Variables"
+
+    ''' <summary>
+    ''' Public fields can be read and changed by any code holding this form. Numeric fields start at
+    ''' 0, Boolean fields at False, and String fields at Nothing until first assigned, so code
+    ''' reading a string before then must allow for Nothing.
+    ''' </summary>
+    Public PX As Single
+    Public PY As Single
+    Public PSize As String
+
+    'File Saving and Loading Variables
+    Dim FileTitle As String
+    ''' <summary>
+    ''' Dim at class level makes a field Private, so these are visible only inside FormMain.
+    ''' </summary>
+    Dim saveFileName As String
+    Dim strCommandLine As String
+
+    'Updates
+    Public Upgrade As Single
+
+    'Variables for testing the position of the cursor in the textbox
+    Public PositionStart As Integer
+    Public PositionEnd As Boolean
+    Public numofstrings As Single
+
+    Public stringopennote As String
+
+    'Key Presses
+    Public Backspace As Boolean
+    ''' <summary>
+    ''' These Dim flags are Private, unlike the Public Backspace and Delete flags beside them.
+    ''' </summary>
+    Dim ChkKey As Boolean
+    Dim CtrlKey As Boolean
+    Public Delete As Boolean
+    Dim FN As String
+    Public fretnumber As String
+
+    Public KeyType As String
+
+    Public Space As Boolean
+    ''' <summary>
+    ''' In VB.NET all three names take the Integer type from the one As clause.
+    ''' </summary>
+    Dim T1, T2, T3 As Integer
+    Dim T4 As String
+
+    'Repeat Sectons
+    Public CursorLocation As Integer
+    Public PositionHolder As Integer
+    Public Repeatstart As Single
+
+    'Moving Cursor
+    Public MovingZ As Single
+
+    Public Test As String
+
+    '#################Tab Change#################
+
+#End Region
+
+End Class
