@@ -432,6 +432,41 @@ zippy:
 
 #End Region
 
+    Private Sub FormMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        On Error GoTo zippy
+        Dim StringCode As String
+
+        ' The version goes into the header row of every saved sheet.
+        VerTextBox.Text = Version
+
+        ' The window position and string code that the last closing stored are read back, where
+        ' there are any.
+        If GetSetting("Tab Writer", "Defaults", "PX") <> "" Then
+            Me.StartPosition = FormStartPosition.Manual
+            Me.Location = New Point(GetSetting("Tab Writer", "Defaults", "PX"), GetSetting("Tab Writer", "Defaults", "PY"))
+        End If
+        StringCode = GetSetting("Tab Writer", "Defaults", "StringNumber")
+        If StringCode <> "" Then
+            StringsLbl.Text = StringCode
+            StringNumTextBox.Text = StringCode
+            InstType = Mid(StringCode, 2, 1)
+        End If
+
+        NewToolStripMenuItem_Click(sender, e)
+        Exit Sub
+zippy:
+        MsgBox("error in FormMain_Load", MsgBoxStyle.Critical)
+        Exit Sub
+    End Sub
+
+    Private Sub SaveTopLeftPos()
+        ' Stored beside the string count, and read back by FormMain_Load.
+        PX = Me.Left
+        PY = Me.Top
+        SaveSetting("Tab Writer", "Defaults", "PX", PX)
+        SaveSetting("Tab Writer", "Defaults", "PY", PY)
+    End Sub
+
     Private Sub FormMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         On Error GoTo zippy
 

@@ -21,44 +21,7 @@ Partial Public Class FormMain
         If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             FileName = SaveFileDialog1.FileName
             FileNameLbl.Text = FileName
-            ' The saved file carries a header row at offset 77, between the first row and the rest
-            ' of the sheet. Open reads that row back at the same offsets, so these positions must
-            ' match those used in OpenToolStripMenuItem_Click.
-            TabTextBox.SelectionStart = 77
-            ' The header fields reach TabTextBox through the clipboard, so the clipboard holds the
-            ' version text once the save is done.
-            LineTextBox.SelectAll()
-            LineTextBox.Copy()
-            TabTextBox.Paste()
-
-            TabTextBox.SelectionStart = 77
-            StringNumTextBox.SelectAll()
-            StringNumTextBox.Copy()
-            ' With two characters selected, the paste overwrites the first two characters of the
-            ' inserted header with the string-count code, for example "6G" or "XB".
-            TabTextBox.SelectionLength = 2
-            TabTextBox.Paste()
-
-            VerTextBox.SelectAll()
-            VerTextBox.Copy()
-            ' Offsets 80 to 82 hold the three-character version. Open reads this field into T4 and
-            ' compares it with Version.
-            TabTextBox.SelectionStart = 80
-            TabTextBox.SelectionLength = 3
-            TabTextBox.Paste()
-
-            Dim sw As StreamWriter = New StreamWriter(FileName, False)
-            sw.Write(TabTextBox.Text)
-            sw.Close()
-            ' This removes the header row again so the editor shows only the tablature. It assumes
-            ' the inserted row is exactly 77 characters long.
-            TabTextBox.SelectionStart = 77
-            TabTextBox.SelectionLength = 77
-            TabTextBox.Cut()
-            TabTextBox.SelectionStart = 77
-            ' Every paste and cut above fires TextChanged, which sets ChangeLbl to "1". This reset
-            ' must come after the Cut, or a saved sheet would still show as changed.
-            ChangeLbl.Text = "0"
+            WriteTabFile(FileName)
         Else
             ' Cancelling the dialog leaves the sheet marked as changed, so New and Open will still
             ' offer to save.
@@ -69,6 +32,65 @@ Partial Public Class FormMain
 ErrorInCode:
         MsgBox("error in SaveFileAs", MsgBoxStyle.Critical)
     End Sub 'Save File
+
+    Private Sub SaveFile()
+        On Error GoTo ErrorInCode
+        ' A sheet that has not been saved or opened yet has no file name, so it is saved as a new
+        ' file.
+        If FileNameLbl.Text = "" Then
+            SaveFileAs()
+        Else
+            WriteTabFile(FileNameLbl.Text)
+        End If
+        Exit Sub
+ErrorInCode:
+        MsgBox("error in SaveFile", MsgBoxStyle.Critical)
+    End Sub
+
+    ''' <summary>
+    ''' Writes the sheet with its header row to FileName and marks it unchanged. Errors go to the
+    ''' handler of the caller, SaveFile or SaveFileAs.
+    ''' </summary>
+    Private Sub WriteTabFile(ByVal FileName As String)
+        ' The saved file carries a header row at offset 77, between the first row and the rest
+        ' of the sheet. Open reads that row back at the same offsets, so these positions must
+        ' match those used in OpenToolStripMenuItem_Click.
+        TabTextBox.SelectionStart = 77
+        ' The header fields reach TabTextBox through the clipboard, so the clipboard holds the
+        ' version text once the save is done.
+        LineTextBox.SelectAll()
+        LineTextBox.Copy()
+        TabTextBox.Paste()
+
+        TabTextBox.SelectionStart = 77
+        StringNumTextBox.SelectAll()
+        StringNumTextBox.Copy()
+        ' With two characters selected, the paste overwrites the first two characters of the
+        ' inserted header with the string-count code, for example "6G" or "XB".
+        TabTextBox.SelectionLength = 2
+        TabTextBox.Paste()
+
+        VerTextBox.SelectAll()
+        VerTextBox.Copy()
+        ' Offsets 80 to 82 hold the three-character version. Open reads this field into T4 and
+        ' compares it with Version.
+        TabTextBox.SelectionStart = 80
+        TabTextBox.SelectionLength = 3
+        TabTextBox.Paste()
+
+        Dim sw As StreamWriter = New StreamWriter(FileName, False)
+        sw.Write(TabTextBox.Text)
+        sw.Close()
+        ' This removes the header row again so the editor shows only the tablature. It assumes
+        ' the inserted row is exactly 77 characters long.
+        TabTextBox.SelectionStart = 77
+        TabTextBox.SelectionLength = 77
+        TabTextBox.Cut()
+        TabTextBox.SelectionStart = 77
+        ' Every paste and cut above fires TextChanged, which sets ChangeLbl to "1". This reset
+        ' must come after the Cut, or a saved sheet would still show as changed.
+        ChangeLbl.Text = "0"
+    End Sub
 
 
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click

@@ -1,0 +1,14 @@
+Public NotInheritable Class AboutBox1
+
+    Private Sub AboutBox1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Title and version come from the assembly attributes that the project file sets.
+        Me.Text = String.Format("About {0}", My.Application.Info.Title)
+        Me.LabelProductName.Text = My.Application.Info.Title
+        Me.LabelVersion.Text = String.Format("Version {0}", My.Application.Info.Version.ToString)
+    End Sub
+
+    Private Sub OKButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKButton.Click
+        Me.Close()
+    End Sub
+
+End Class

@@ -1,0 +1,113 @@
+Imports System.Reflection
+
+''' <summary>
+''' Runs FormMain as the program does, on a thread of its own, and answers the modal dialogs that
+''' its menus open as a person would: each answer waits in a queue for the next dialog.
+''' </summary>
+Module UiHelper
+
+    Private ReadOnly Answers As New Queue(Of Action(Of Form))
+    ''' <summary>The text of every message box shown, in order.</summary>
+    Public ReadOnly Messages As New List(Of String)
+
+    ''' <summary>
+    ''' Shows a new FormMain on a new thread, runs body with it and disposes of it without the
+    ''' closing prompt. Settings start empty unless keepSettings is set. A message that starts
+    ''' with "error in", or a dialog that no answer was queued for, fails the test.
+    ''' </summary>
+    Sub Run(ByVal body As Action(Of FormMain), Optional ByVal keepSettings As Boolean = False)
+        Dim failure As Exception = Nothing
+        Dim worker As New Threading.Thread(
+            Sub()
+                Dim ticker As New Timer With {.Interval = 40}
+                Try
+                    Messages.Clear()
+                    Answers.Clear()
+                    If Not keepSettings Then ClearSettings()
+                    AddHandler ticker.Tick, AddressOf Tick
+                    ticker.Start()
+                    Dim f As New FormMain()
+                    f.Show()
+                    Application.DoEvents()
+                    body(f)
+                    f.Dispose()
+                Catch ex As Exception
+                    failure = ex
+                Finally
+                    ticker.Dispose()
+                End Try
+            End Sub)
+        worker.SetApartmentState(Threading.ApartmentState.STA)
+        worker.Start()
+        worker.Join()
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+        Assert.DoesNotContain(Messages, Function(m) m.StartsWith("error in") OrElse m = "unanswered")
+    End Sub
+
+    Sub ClearSettings()
+        Try
+            DeleteSetting("Tab Writer")
+        Catch ex As ArgumentException
+        End Try
+    End Sub
+
+    ''' <summary>Queues a click on the button with this caption, after typing entry into the dialog's text box.</summary>
+    Sub Answer(ByVal caption As String, Optional ByVal entry As String = Nothing)
+        Answers.Enqueue(
+            Sub(d)
+                If entry IsNot Nothing Then Find(Of TextBox)(d, Function(c) True).Text = entry
+                Find(Of Button)(d, Function(b) b.Text.Replace("&", "") = caption).PerformClick()
+            End Sub)
+    End Sub
+
+    ''' <summary>Queues the answer for an open or save dialog: the file name, then Open or Save.</summary>
+    Sub AnswerFile(ByVal path As String)
+        Answers.Enqueue(
+            Sub(d)
+                Dim dialog As Object = Field(d, "owner")
+                Field(dialog, "fileNameComboBox").Text = path
+                Field(dialog, "openSaveButton").PerformClick()
+            End Sub)
+    End Sub
+
+    ''' <summary>Queues any other handling of the next dialog, given the dialog's component.</summary>
+    Sub AnswerWith(ByVal handle As Action(Of Object))
+        Answers.Enqueue(Sub(d) handle(Field(d, "owner")))
+    End Sub
+
+    ''' <summary>Reads a field that the type of o or one of its bases declares, public or not.</summary>
+    Function Field(ByVal o As Object, ByVal name As String) As Object
+        Dim t As Type = o.GetType()
+        Do Until t Is Nothing
+            Dim fi As FieldInfo = t.GetField(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic)
+            If fi IsNot Nothing Then Return fi.GetValue(o)
+            t = t.BaseType
+        Loop
+        Return Nothing
+    End Function
+
+    Function Find(Of T As Control)(ByVal parent As Control, ByVal match As Func(Of T, Boolean)) As T
+        For Each c As Control In parent.Controls
+            If TypeOf c Is T AndAlso match(CType(c, T)) Then Return CType(c, T)
+            Dim inner As T = Find(c, match)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
+
+    Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
+        For Each d As Form In Application.OpenForms
+            If TypeOf d Is FormMain OrElse TypeOf d Is AboutBox1 OrElse Not d.Visible Then Continue For
+            Dim text As Object = Field(d, "msgbox_text")
+            If text IsNot Nothing Then Messages.Add(text)
+            If Answers.Count > 0 Then
+                Answers.Dequeue()(d)
+            Else
+                Messages.Add("unanswered")
+                d.Close()
+            End If
+            Exit For
+        Next
+    End Sub
+
+End Module
