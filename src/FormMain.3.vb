@@ -408,7 +408,7 @@ Type1:
         FileTitle = Strings.Left(FileTitle, ii)
         ' This reuses the form-level T1, not the locals of the key handlers.
         T1 = 0
-        T1 = InStr(FileTitle, "\")
+        T1 = InStr(FileTitle, IO.Path.DirectorySeparatorChar)
         If T1 <> 0 Then
             ' Each pass drops everything up to the first "\", so "C:\Tabs\song" becomes
             ' "Tabs\song" and then "song".
@@ -417,7 +417,7 @@ Type1:
                 ii = ii - T1
                 FileTitle = Strings.Right(FileTitle, ii)
                 T1 = 0
-                T1 = InStr(FileTitle, "\")
+                T1 = InStr(FileTitle, IO.Path.DirectorySeparatorChar)
             Loop Until T1 = 0
         End If
         Me.Text = "Tab Writer - " & FileTitle

@@ -59,6 +59,9 @@ Partial Public Class FormMain
                 If InstType = "G" Then
                     btnAltPlay.Visible = False
                     btnStop.Visible = False
+                    ' On Mono, SelectAll selects nothing in a multi-line box that is already wholly
+                    ' selected, so here and wherever such a box is copied it is deselected first.
+                    TwelveStringGTextBox.DeselectAll()
                     TwelveStringGTextBox.SelectAll()
                     ' Each scale template is copied from its own hidden text box to the clipboard
                     ' and pasted, which replaces the user's clipboard contents.
@@ -73,6 +76,7 @@ Partial Public Class FormMain
                 ElseIf InstType = "B" Then
                     btnAltPlay.Visible = False
                     btnStop.Visible = False
+                    TwelveStringBTextBox.DeselectAll()
                     TwelveStringBTextBox.SelectAll()
                     TwelveStringBTextBox.Copy()
                     TabTextBox.SelectionLength = 1
@@ -101,6 +105,7 @@ Partial Public Class FormMain
                 If InstType = "G" Then
                     btnAltPlay.Visible = False
                     btnStop.Visible = False
+                    EightStringGTextBox.DeselectAll()
                     EightStringGTextBox.SelectAll()
                     EightStringGTextBox.Copy()
                     TabTextBox.SelectionLength = 1
@@ -111,6 +116,7 @@ Partial Public Class FormMain
                 ElseIf InstType = "B" Then
                     btnAltPlay.Visible = False
                     btnStop.Visible = False
+                    EightStringBTextBox.DeselectAll()
                     EightStringBTextBox.SelectAll()
                     EightStringBTextBox.Copy()
                     TabTextBox.SelectionLength = 1
@@ -141,6 +147,7 @@ Partial Public Class FormMain
                 If InstType = "G" Then
                     btnAltPlay.Visible = False
                     btnStop.Visible = False
+                    SevenStringGTextBox.DeselectAll()
                     SevenStringGTextBox.SelectAll()
                     SevenStringGTextBox.Copy()
                     TabTextBox.SelectionLength = 1
@@ -151,6 +158,7 @@ Partial Public Class FormMain
                 ElseIf InstType = "B" Then
                     btnAltPlay.Visible = False
                     btnStop.Visible = False
+                    SevenStringBTextBox.DeselectAll()
                     SevenStringBTextBox.SelectAll()
                     SevenStringBTextBox.Copy()
                     TabTextBox.SelectionLength = 1
@@ -179,6 +187,7 @@ Partial Public Class FormMain
                 If InstType = "G" Then
                     btnAltPlay.Visible = False
                     btnStop.Visible = False
+                    SixStringGTextBox.DeselectAll()
                     SixStringGTextBox.SelectAll()
                     SixStringGTextBox.Copy()
                     TabTextBox.SelectionLength = 1
@@ -189,6 +198,7 @@ Partial Public Class FormMain
                 ElseIf InstType = "B" Then
                     btnAltPlay.Visible = False
                     btnStop.Visible = False
+                    SixStringBTextBox.DeselectAll()
                     SixStringBTextBox.SelectAll()
                     SixStringBTextBox.Copy()
                     TabTextBox.SelectionLength = 1
@@ -216,6 +226,7 @@ Partial Public Class FormMain
                     TabTextBox.SelectionLength = 1
                 Loop Until TabTextBox.SelectedText = ""
                 TabTextBox.DeselectAll()
+                FiveStringBTextBox.DeselectAll()
                 FiveStringBTextBox.SelectAll()
                 FiveStringBTextBox.Copy()
                 TabTextBox.SelectionLength = 1
@@ -242,6 +253,7 @@ Partial Public Class FormMain
                     TabTextBox.SelectionLength = 1
                 Loop Until TabTextBox.SelectedText = ""
                 TabTextBox.DeselectAll()
+                FourStringBTextBox.DeselectAll()
                 FourStringBTextBox.SelectAll()
                 FourStringBTextBox.Copy()
                 TabTextBox.SelectionLength = 1

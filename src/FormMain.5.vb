@@ -54,10 +54,13 @@ ErrorInCode:
     Private Sub WriteTabFile(ByVal FileName As String)
         ' The saved file carries a header row at offset 77, between the first row and the rest
         ' of the sheet. Open reads that row back at the same offsets, so these positions must
-        ' match those used in OpenToolStripMenuItem_Click.
+        ' match those used in OpenToolStripMenuItem_Click. A selection left in the sheet, by the
+        ' user or by the typing keys, would be pasted over, so it is dropped first.
+        TabTextBox.DeselectAll()
         TabTextBox.SelectionStart = 77
         ' The header fields reach TabTextBox through the clipboard, so the clipboard holds the
         ' version text once the save is done.
+        LineTextBox.DeselectAll()
         LineTextBox.SelectAll()
         LineTextBox.Copy()
         TabTextBox.Paste()
@@ -103,6 +106,7 @@ ErrorInCode:
 
     Private Sub SelectAllToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectAllToolStripMenuItem.Click
         On Error GoTo ErrorInCode
+        TabTextBox.DeselectAll()
         TabTextBox.SelectAll()
         Exit Sub
 ErrorInCode:
@@ -148,7 +152,9 @@ ErrorInCode:
 
         ' With all text selected, the first paste replaces the sheet with the blank template and
         ' the next four append to it. A new sheet is five copies of SpaceTextBox's text.
+        TabTextBox.DeselectAll()
         TabTextBox.SelectAll()
+        SpaceTextBox.DeselectAll()
         SpaceTextBox.SelectAll()
         SpaceTextBox.Copy()
         For j = 1 To 5
@@ -679,22 +685,23 @@ ErrorInCode:
             Else
                 FileTitle = saveFileName
                 ' This drops the last four characters, the extension, and then removes everything
-                ' up to each backslash. "C:\Tabs\song.twf" becomes "C:\Tabs\song" and then "song".
+                ' up to each folder separator, a backslash on Windows. "C:\Tabs\song.twf" becomes
+                ' "C:\Tabs\song" and then "song".
                 s1 = Len(FileTitle) - 4
                 FileTitle = Strings.Left(FileTitle, s1)
-                ' From here T1 holds a backslash position, not the recognised-code flag. InStr
+                ' From here T1 holds a separator position, not the recognised-code flag. InStr
                 ' returns 0 when there is none, and comparing with Nothing tests for that 0.
                 T1 = 0
-                T1 = InStr(FileTitle, "\")
+                T1 = InStr(FileTitle, IO.Path.DirectorySeparatorChar)
                 If T1 = Nothing Then
                 Else
                     While T1 > 0
-                        ' Right keeps the d1 characters after the backslash at position T1, so
+                        ' Right keeps the d1 characters after the separator at position T1, so
                         ' each pass removes one folder level.
                         d1 = Len(FileTitle) - T1
                         FileTitle = Strings.Right(FileTitle, d1)
                         T1 = 0
-                        T1 = InStr(FileTitle, "\")
+                        T1 = InStr(FileTitle, IO.Path.DirectorySeparatorChar)
                     End While
                 End If
             End If 'saveFilename=""

@@ -59,17 +59,17 @@ Partial Public Class FormMain
             Dim x As Integer
             x = 0
 
-            x = InStr(FileTitle, "\")   'finds the path
+            x = InStr(FileTitle, IO.Path.DirectorySeparatorChar)   'finds the path
 
             If Not x = 0 Then
-                ' Each pass keeps only the text after the first backslash. Example: "C:\Tabs\song"
-                ' has x = 3, leaving "Tabs\song", then x = 5, leaving "song".
+                ' Each pass keeps only the text after the first folder separator. Example:
+                ' "C:\Tabs\song" has x = 3, leaving "Tabs\song", then x = 5, leaving "song".
                 Do
                     LoopCounter = Len(FileTitle) - x
                     FileTitle = (Strings.Right(FileTitle, LoopCounter))   'removes the path
 
                     x = 0
-                    x = InStr(FileTitle, "\")
+                    x = InStr(FileTitle, IO.Path.DirectorySeparatorChar)
 
                 Loop While Not x = 0   'loop continues until no more slashes in filetitle 
 

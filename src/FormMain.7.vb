@@ -517,6 +517,7 @@ Err_TwelveToolStripMenuItem2_Click:
             dashPos = InStr(lineText, "-")
 
             If barPos = 0 And dashPos = 0 Then
+                LineTextBox.DeselectAll()
                 LineTextBox.SelectAll()
                 ' Copy replaces whatever the user had on the clipboard.
                 LineTextBox.Copy()

@@ -1,5 +1,8 @@
 Imports System.Reflection
 
+' One form at a time: Mono's Windows Forms and its printer list are not safe across threads.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Runs FormMain as the program does, on a thread of its own, and answers the modal dialogs that
 ''' its menus open as a person would: each answer waits in a queue for the next dialog.
@@ -85,6 +88,17 @@ Module UiHelper
         Loop
         Return Nothing
     End Function
+
+    ''' <summary>
+    ''' Presses a key in box as the keyboard does: key down, the character it types (if any), key up.
+    ''' </summary>
+    Sub Press(ByVal box As Control, ByVal key As Keys, Optional ByVal typed As Char = Nothing)
+        Dim wndProc As MethodInfo = box.GetType().GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic)
+        wndProc.Invoke(box, {Message.Create(box.Handle, &H100, New IntPtr(key), IntPtr.Zero)})
+        If typed <> Nothing Then wndProc.Invoke(box, {Message.Create(box.Handle, &H102, New IntPtr(AscW(typed)), IntPtr.Zero)})
+        wndProc.Invoke(box, {Message.Create(box.Handle, &H101, New IntPtr(key), IntPtr.Zero)})
+        Application.DoEvents()
+    End Sub
 
     Function Find(Of T As Control)(ByVal parent As Control, ByVal match As Func(Of T, Boolean)) As T
         For Each c As Control In parent.Controls
