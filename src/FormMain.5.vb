@@ -106,7 +106,9 @@ ErrorInCode:
 
     Private Sub SelectAllToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectAllToolStripMenuItem.Click
         On Error GoTo ErrorInCode
-        TabTextBox.DeselectAll()
+        ' On Mono, SelectAll also selects nothing while the caret is at the end of the text, as it
+        ' is after a staff is added, so the caret goes to the start first.
+        TabTextBox.Select(0, 0)
         TabTextBox.SelectAll()
         Exit Sub
 ErrorInCode:
@@ -152,7 +154,7 @@ ErrorInCode:
 
         ' With all text selected, the first paste replaces the sheet with the blank template and
         ' the next four append to it. A new sheet is five copies of SpaceTextBox's text.
-        TabTextBox.DeselectAll()
+        TabTextBox.Select(0, 0)
         TabTextBox.SelectAll()
         SpaceTextBox.DeselectAll()
         SpaceTextBox.SelectAll()

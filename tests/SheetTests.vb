@@ -1,23 +1,209 @@
 Public Class SheetTests
 
-    Private Shared ReadOnly Blank As String = New String(" "c, 75) & vbCrLf
+    Private Shared Function Field(ByVal f As FormMain, ByVal name As String) As Object
+        Return UiHelper.Field(f, name)
+    End Function
 
-    Private Shared Function StaffRow(ByVal letter As String) As String
-        Return letter & " |" & New String("-"c, 71) & "|" & vbCrLf
+    Private Shared Function StringEntries(ByVal f As FormMain) As ToolStripMenuItem()
+        Return {f.FourToolStripMenuItem1, f.FiveToolStripMenuItem1, f.SixToolStripMenuItem1, f.SevenToolStripMenuItem1,
+                f.EightToolStripMenuItem1, f.TwelveToolStripMenuItem2, f.SixToolStripMenuItem2, f.SevenToolStripMenuItem2,
+                f.EightToolStripMenuItem, f.TwelveToolStripMenuItem1}
     End Function
 
     <Fact>
-    Sub AddTablatureStaffAppendsTheSixStringGuitarStaff()
+    Sub NewAsksToSaveChangesThenGivesABlankSheet()
         UiHelper.Run(
             Sub(f)
-                f.NewToolStripMenuItem.PerformClick()
                 f.SixToolStripMenuItem2.PerformClick()
                 f.AddScaleToolStripMenuItem1.PerformClick()
-                Dim expected As String = String.Concat(Enumerable.Repeat(Blank, 5))
-                For Each letter As String In {"e", "b", "G", "D", "A", "E"}
-                    expected &= StaffRow(letter)
+                UiHelper.Answer("No")
+                f.NewToolStripMenuItem.PerformClick()
+                Assert.Equal({"Save changes?"}, UiHelper.Messages)
+                Assert.Equal(UiHelper.NewSheet, f.TabTextBox.Text)
+                Assert.Equal("Tab Writer - New Tab Writer File", f.Text)
+                Assert.Equal("0", f.ChangeLbl.Text)
+                Assert.All(StringEntries(f), Sub(entry) Assert.True(entry.Enabled))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub EachStringsEntrySetsItsCodeAndInstrumentAndUnchecksTheOthers()
+        Dim codes As String() = {"4B", "5B", "6B", "7B", "8B", "XB", "6G", "7G", "8G", "XG"}
+        UiHelper.Run(
+            Sub(f)
+                Dim entries As ToolStripMenuItem() = StringEntries(f)
+                For Each entry As ToolStripMenuItem In entries
+                    entry.Checked = True
                 Next
-                Assert.Equal(expected & Blank, f.TabTextBox.Text)
+                For i As Integer = 0 To entries.Length - 1
+                    entries(i).Checked = False
+                    entries(i).PerformClick()
+                    Assert.Equal(codes(i), f.StringsLbl.Text)
+                    Assert.Equal(codes(i), f.StringNumTextBox.Text)
+                    Assert.Equal(codes(i).Substring(1), Field(f, "InstType"))
+                    For j As Integer = 0 To entries.Length - 1
+                        Assert.Equal(i = j, entries(j).Checked)
+                    Next
+                    entries(i).Checked = True
+                Next
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub AddTablatureStaffAppendsTheChosenStaff()
+        Dim letters As String() = {"GDAE", "GDAEB", "CGDAEB", "FCGDAEB", "GgDdAaEe", "GggDddAaaEee",
+                                   "ebGDAE", "ebGDAEB", "ebGDAEBF", "eeBBgGdDaAeE"}
+        UiHelper.Run(
+            Sub(f)
+                Dim entries As ToolStripMenuItem() = StringEntries(f)
+                For i As Integer = 0 To entries.Length - 1
+                    UiHelper.Answer("No")
+                    f.NewToolStripMenuItem.PerformClick()
+                    entries(i).PerformClick()
+                    f.AddScaleToolStripMenuItem1.PerformClick()
+                    Assert.Equal(UiHelper.NewSheet & UiHelper.Staff(letters(i)), f.TabTextBox.Text)
+                Next
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub AddTablatureStaffThreeTimesGivesThreeStaffs()
+        UiHelper.Run(
+            Sub(f)
+                f.SixToolStripMenuItem2.PerformClick()
+                For i As Integer = 1 To 3
+                    f.AddScaleToolStripMenuItem1.PerformClick()
+                Next
+                Dim staff As String = UiHelper.Staff("ebGDAE")
+                Assert.Equal(UiHelper.NewSheet & staff & staff & staff, f.TabTextBox.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub AddTablatureStaffAfterAnUnknownFileWaitsForAStringCount()
+        Dim file As String = Path.GetTempFileName()
+        IO.File.WriteAllText(file, "not a sheet" & vbCrLf)
+        UiHelper.Run(
+            Sub(f)
+                UiHelper.AnswerFile(file)
+                UiHelper.Answer("Cancel")
+                f.OpenToolStripMenuItem.PerformClick()
+                Assert.Equal("", f.TabTextBox.Text)
+                Assert.Equal("Tab Writer - New Tab Writer File", f.Text)
+                UiHelper.Answer("OK")
+                f.AddScaleToolStripMenuItem1.PerformClick()
+                Assert.Equal("", f.TabTextBox.Text)
+                f.NewToolStripMenuItem.PerformClick()
+                UiHelper.Answer("OK")
+                f.AddScaleToolStripMenuItem1.PerformClick()
+                Assert.Equal(UiHelper.NewSheet, f.TabTextBox.Text)
+                Assert.Equal(2, UiHelper.Messages.Where(Function(m) m = "You must select your number of strings to add a staff").Count)
+                f.SevenToolStripMenuItem2.PerformClick()
+                f.AddScaleToolStripMenuItem1.PerformClick()
+                Assert.Equal(UiHelper.NewSheet & UiHelper.Staff("ebGDAEB"), f.TabTextBox.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub AddAndRemoveTablatureDividerOnTheStaffsFirstRowOnly()
+        UiHelper.Run(
+            Sub(f)
+                f.SixToolStripMenuItem2.PerformClick()
+                f.AddScaleToolStripMenuItem1.PerformClick()
+                Dim plain As String = f.TabTextBox.Text
+                f.TabTextBox.Select(6 * 77 + 30, 0)
+                UiHelper.Answer("OK")
+                f.AddScaleToolStripMenuItem.PerformClick()
+                Assert.Equal({"Place the cursor on the top line of the staff you want to add the divider to"}, UiHelper.Messages)
+                Assert.Equal(plain, f.TabTextBox.Text)
+                f.TabTextBox.Select(5 * 77 + 30, 0)
+                f.AddScaleToolStripMenuItem.PerformClick()
+                Dim divided As String = plain
+                For r As Integer = 5 To 10
+                    divided = divided.Remove(r * 77 + 30, 1).Insert(r * 77 + 30, "|")
+                Next
+                Assert.Equal(divided, f.TabTextBox.Text)
+                f.TabTextBox.Select(5 * 77 + 30, 0)
+                f.RemoveTablatureDividerToolStripMenuItem.PerformClick()
+                Assert.Equal(plain, f.TabTextBox.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub RemoveDividerRefusesTheStaffsEnds()
+        UiHelper.Run(
+            Sub(f)
+                f.SixToolStripMenuItem2.PerformClick()
+                f.AddScaleToolStripMenuItem1.PerformClick()
+                Dim plain As String = f.TabTextBox.Text
+                For Each column As Integer In {2, 74}
+                    f.TabTextBox.Select(5 * 77 + column, 0)
+                    UiHelper.Answer("OK")
+                    f.RemoveTablatureDividerToolStripMenuItem.PerformClick()
+                Next
+                Assert.Equal(Enumerable.Repeat("You can not remove the first or last divider", 2), UiHelper.Messages)
+                Assert.Equal(plain, f.TabTextBox.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub AddBlankLinesInsertsRowsAtTheCaretsRow()
+        UiHelper.Run(
+            Sub(f)
+                f.SixToolStripMenuItem2.PerformClick()
+                f.AddScaleToolStripMenuItem1.PerformClick()
+                Dim sheet As String = f.TabTextBox.Text
+                f.TabTextBox.Select(2 * 77 + 10, 0)
+                UiHelper.Answer("OK", "2")
+                f.AddWhiteSpaceToolStripMenuItem.PerformClick()
+                Assert.Equal(UiHelper.Blank & UiHelper.Blank & sheet, f.TabTextBox.Text)
+                sheet = f.TabTextBox.Text
+                f.TabTextBox.Select(2 * 77 + 10, 0)
+                UiHelper.Answer("OK", "two")
+                UiHelper.Answer("OK")
+                f.AddWhiteSpaceToolStripMenuItem.PerformClick()
+                f.TabTextBox.Select(8 * 77 + 10, 0)
+                UiHelper.Answer("OK", "2")
+                UiHelper.Answer("OK")
+                f.AddWhiteSpaceToolStripMenuItem.PerformClick()
+                Assert.Equal({"You must enter a number", "You can not add any lines to the tablature staff"}, UiHelper.Messages)
+                Assert.Equal(sheet, f.TabTextBox.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub RemoveLineRemovesABlankRowButNotTheFirstOrAStaffRow()
+        UiHelper.Run(
+            Sub(f)
+                f.SixToolStripMenuItem2.PerformClick()
+                f.AddScaleToolStripMenuItem1.PerformClick()
+                Dim sheet As String = f.TabTextBox.Text
+                f.TabTextBox.Select(2 * 77 + 10, 0)
+                f.RemoveLineToolStripMenuItem.PerformClick()
+                Assert.Equal(sheet.Substring(77), f.TabTextBox.Text)
+                sheet = f.TabTextBox.Text
+                For Each caret As Integer In {10, 5 * 77 + 10}
+                    f.TabTextBox.Select(caret, 0)
+                    UiHelper.Answer("OK")
+                    f.RemoveLineToolStripMenuItem.PerformClick()
+                Next
+                Assert.Equal({"You can not remove the first line of the tablature", "You can not remove any line of the tablature staff"}, UiHelper.Messages)
+                Assert.Equal(sheet, f.TabTextBox.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub SelectAllAndCopyPutTheWholeSheetOnTheClipboard()
+        UiHelper.Run(
+            Sub(f)
+                f.SixToolStripMenuItem2.PerformClick()
+                f.AddScaleToolStripMenuItem1.PerformClick()
+                For i As Integer = 1 To 2
+                    Clipboard.Clear()
+                    f.SelectAllToolStripMenuItem.PerformClick()
+                    f.CopyToolStripMenuItem.PerformClick()
+                    Assert.Equal(f.TabTextBox.Text, Clipboard.GetText())
+                Next
             End Sub)
     End Sub
 

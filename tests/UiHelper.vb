@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ' One form at a time: Mono's Windows Forms and its printer list are not safe across threads.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -8,6 +6,10 @@ Imports System.Reflection
 ''' its menus open as a person would: each answer waits in a queue for the next dialog.
 ''' </summary>
 Module UiHelper
+
+    ''' <summary>A blank row of a sheet, and a new sheet: five of them.</summary>
+    Public ReadOnly Blank As String = New String(" "c, 75) & vbCrLf
+    Public ReadOnly NewSheet As String = String.Concat(Enumerable.Repeat(Blank, 5))
 
     Private ReadOnly Answers As New Queue(Of Action(Of Form))
     ''' <summary>The text of every message box shown, in order.</summary>
@@ -87,6 +89,15 @@ Module UiHelper
             t = t.BaseType
         Loop
         Return Nothing
+    End Function
+
+    ''' <summary>A staff with a string row for each letter, top to bottom, and its blank row.</summary>
+    Function Staff(ByVal letters As String) As String
+        Dim rows As String = ""
+        For Each letter As Char In letters
+            rows &= letter & " |" & New String("-"c, 71) & "|" & vbCrLf
+        Next
+        Return rows & Blank
     End Function
 
     ''' <summary>
