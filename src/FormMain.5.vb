@@ -552,6 +552,7 @@ ErrorInCode:
             SixToolStripMenuItem2.Enabled = False
             SevenToolStripMenuItem2.Checked = False
             SevenToolStripMenuItem2.Enabled = False
+            EightToolStripMenuItem1.Checked = False
             EightToolStripMenuItem1.Enabled = False
             TwelveToolStripMenuItem2.Checked = False
             TwelveToolStripMenuItem2.Enabled = False
