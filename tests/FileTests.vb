@@ -4,12 +4,6 @@ Public Class FileTests
         Return Path.Combine(Path.GetTempPath(), "tw-" & Guid.NewGuid().ToString("N") & ".twf")
     End Function
 
-    Private Shared Function StringEntries(ByVal f As FormMain) As ToolStripMenuItem()
-        Return {f.FourToolStripMenuItem1, f.FiveToolStripMenuItem1, f.SixToolStripMenuItem1, f.SevenToolStripMenuItem1,
-                f.EightToolStripMenuItem1, f.TwelveToolStripMenuItem2, f.SixToolStripMenuItem2, f.SevenToolStripMenuItem2,
-                f.EightToolStripMenuItem, f.TwelveToolStripMenuItem1}
-    End Function
-
     ''' <summary>A saved sheet: a blank row, the header row with this code and version, two blank rows.</summary>
     Private Shared Function SavedSheet(ByVal code As String, ByVal version As String) As String
         Dim file As String = TempSheet()
@@ -38,7 +32,7 @@ Public Class FileTests
                 Dim edited As String = f.TabTextBox.Text
                 f.SaveToolStripMenuItem.PerformClick()
                 f.NewToolStripMenuItem.PerformClick()
-                For Each entry As ToolStripMenuItem In StringEntries(f)
+                For Each entry As ToolStripMenuItem In UiHelper.StringEntries(f)
                     entry.Checked = True
                 Next
                 UiHelper.AnswerFile(file)
@@ -49,8 +43,8 @@ Public Class FileTests
                 Assert.Equal("8G", f.StringNumTextBox.Text)
                 Assert.Equal("Tab Writer - " & Path.GetFileNameWithoutExtension(file), f.Text)
                 Assert.Equal("0", f.ChangeLbl.Text)
-                Assert.All(StringEntries(f), Sub(entry) Assert.Equal(entry Is f.EightToolStripMenuItem, entry.Checked))
-                Assert.All(StringEntries(f), Sub(entry) Assert.False(entry.Enabled))
+                Assert.All(UiHelper.StringEntries(f), Sub(entry) Assert.Equal(entry Is f.EightToolStripMenuItem, entry.Checked))
+                Assert.All(UiHelper.StringEntries(f), Sub(entry) Assert.False(entry.Enabled))
             End Sub)
     End Sub
 
@@ -99,13 +93,9 @@ Public Class FileTests
 
     <Fact>
     Sub AnUnknownFileOpensReadOnly()
-        Dim file As String = Path.GetTempFileName()
-        IO.File.WriteAllText(file, "not a sheet" & vbCrLf)
         UiHelper.Run(
             Sub(f)
-                UiHelper.AnswerFile(file)
-                UiHelper.Answer("OK")
-                f.OpenToolStripMenuItem.PerformClick()
+                UiHelper.OpenUnknownFile(f, "not a sheet" & vbCrLf, "OK")
                 Assert.Equal("not a sheet" & vbCrLf, f.TabTextBox.Text)
                 Assert.EndsWith("(Read Only)", f.Text)
                 Assert.All({f.SaveToolStripMenuItem, f.SaveAsToolStripMenuItem, f.EditToolStripMenuItem, f.SetupToolStripMenuItem},

@@ -19,7 +19,6 @@ Public Class PrintTests
                 AddHandler f.PrintDocument1.PrintPage, Sub(sender, e) pages.Add(e.PageSettings.Landscape)
                 UiHelper.AnswerWith(Sub(print) UiHelper.Field(print, "accept_button").PerformClick())
                 f.PrintToolStripMenuItem.PerformClick()
-                Console.WriteLine("pages " & pages.Count)
                 Assert.True(pages.Count > 1)
                 Assert.All(pages, Sub(landscape) Assert.True(landscape))
             End Sub)

@@ -4,25 +4,18 @@ Public Class SheetTests
         Return UiHelper.Field(f, name)
     End Function
 
-    Private Shared Function StringEntries(ByVal f As FormMain) As ToolStripMenuItem()
-        Return {f.FourToolStripMenuItem1, f.FiveToolStripMenuItem1, f.SixToolStripMenuItem1, f.SevenToolStripMenuItem1,
-                f.EightToolStripMenuItem1, f.TwelveToolStripMenuItem2, f.SixToolStripMenuItem2, f.SevenToolStripMenuItem2,
-                f.EightToolStripMenuItem, f.TwelveToolStripMenuItem1}
-    End Function
-
     <Fact>
     Sub NewAsksToSaveChangesThenGivesABlankSheet()
         UiHelper.Run(
             Sub(f)
-                f.SixToolStripMenuItem2.PerformClick()
-                f.AddScaleToolStripMenuItem1.PerformClick()
+                UiHelper.AddSixStringStaff(f)
                 UiHelper.Answer("No")
                 f.NewToolStripMenuItem.PerformClick()
                 Assert.Equal({"Save changes?"}, UiHelper.Messages)
                 Assert.Equal(UiHelper.NewSheet, f.TabTextBox.Text)
                 Assert.Equal("Tab Writer - New Tab Writer File", f.Text)
                 Assert.Equal("0", f.ChangeLbl.Text)
-                Assert.All(StringEntries(f), Sub(entry) Assert.True(entry.Enabled))
+                Assert.All(UiHelper.StringEntries(f), Sub(entry) Assert.True(entry.Enabled))
             End Sub)
     End Sub
 
@@ -31,7 +24,7 @@ Public Class SheetTests
         Dim codes As String() = {"4B", "5B", "6B", "7B", "8B", "XB", "6G", "7G", "8G", "XG"}
         UiHelper.Run(
             Sub(f)
-                Dim entries As ToolStripMenuItem() = StringEntries(f)
+                Dim entries As ToolStripMenuItem() = UiHelper.StringEntries(f)
                 For Each entry As ToolStripMenuItem In entries
                     entry.Checked = True
                 Next
@@ -55,7 +48,7 @@ Public Class SheetTests
                                    "ebGDAE", "ebGDAEB", "ebGDAEBF", "eeBBgGdDaAeE"}
         UiHelper.Run(
             Sub(f)
-                Dim entries As ToolStripMenuItem() = StringEntries(f)
+                Dim entries As ToolStripMenuItem() = UiHelper.StringEntries(f)
                 For i As Integer = 0 To entries.Length - 1
                     UiHelper.Answer("No")
                     f.NewToolStripMenuItem.PerformClick()
@@ -81,13 +74,9 @@ Public Class SheetTests
 
     <Fact>
     Sub AddTablatureStaffAfterAnUnknownFileWaitsForAStringCount()
-        Dim file As String = Path.GetTempFileName()
-        IO.File.WriteAllText(file, "not a sheet" & vbCrLf)
         UiHelper.Run(
             Sub(f)
-                UiHelper.AnswerFile(file)
-                UiHelper.Answer("Cancel")
-                f.OpenToolStripMenuItem.PerformClick()
+                UiHelper.OpenUnknownFile(f, "not a sheet" & vbCrLf, "Cancel")
                 Assert.Equal("", f.TabTextBox.Text)
                 Assert.Equal("Tab Writer - New Tab Writer File", f.Text)
                 UiHelper.Answer("OK")
@@ -108,8 +97,7 @@ Public Class SheetTests
     Sub AddAndRemoveTablatureDividerOnTheStaffsFirstRowOnly()
         UiHelper.Run(
             Sub(f)
-                f.SixToolStripMenuItem2.PerformClick()
-                f.AddScaleToolStripMenuItem1.PerformClick()
+                UiHelper.AddSixStringStaff(f)
                 Dim plain As String = f.TabTextBox.Text
                 f.TabTextBox.Select(6 * 77 + 30, 0)
                 UiHelper.Answer("OK")
@@ -133,8 +121,7 @@ Public Class SheetTests
     Sub RemoveDividerRefusesTheStaffsEnds()
         UiHelper.Run(
             Sub(f)
-                f.SixToolStripMenuItem2.PerformClick()
-                f.AddScaleToolStripMenuItem1.PerformClick()
+                UiHelper.AddSixStringStaff(f)
                 Dim plain As String = f.TabTextBox.Text
                 For Each column As Integer In {2, 74}
                     f.TabTextBox.Select(5 * 77 + column, 0)
@@ -150,8 +137,7 @@ Public Class SheetTests
     Sub AddBlankLinesInsertsRowsAtTheCaretsRow()
         UiHelper.Run(
             Sub(f)
-                f.SixToolStripMenuItem2.PerformClick()
-                f.AddScaleToolStripMenuItem1.PerformClick()
+                UiHelper.AddSixStringStaff(f)
                 Dim sheet As String = f.TabTextBox.Text
                 f.TabTextBox.Select(2 * 77 + 10, 0)
                 UiHelper.Answer("OK", "2")
@@ -175,8 +161,7 @@ Public Class SheetTests
     Sub RemoveLineRemovesABlankRowButNotTheFirstOrAStaffRow()
         UiHelper.Run(
             Sub(f)
-                f.SixToolStripMenuItem2.PerformClick()
-                f.AddScaleToolStripMenuItem1.PerformClick()
+                UiHelper.AddSixStringStaff(f)
                 Dim sheet As String = f.TabTextBox.Text
                 f.TabTextBox.Select(2 * 77 + 10, 0)
                 f.RemoveLineToolStripMenuItem.PerformClick()
@@ -196,8 +181,7 @@ Public Class SheetTests
     Sub SelectAllAndCopyPutTheWholeSheetOnTheClipboard()
         UiHelper.Run(
             Sub(f)
-                f.SixToolStripMenuItem2.PerformClick()
-                f.AddScaleToolStripMenuItem1.PerformClick()
+                UiHelper.AddSixStringStaff(f)
                 For i As Integer = 1 To 2
                     Clipboard.Clear()
                     f.SelectAllToolStripMenuItem.PerformClick()

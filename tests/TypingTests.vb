@@ -1,11 +1,5 @@
 Public Class TypingTests
 
-    ''' <summary>Adds a six-string guitar staff to the new sheet; its first string row is row 5.</summary>
-    Private Shared Sub AddStaff(ByVal f As FormMain)
-        f.SixToolStripMenuItem2.PerformClick()
-        f.AddScaleToolStripMenuItem1.PerformClick()
-    End Sub
-
     Private Shared Function Row(ByVal f As FormMain, ByVal index As Integer) As String
         Return f.TabTextBox.Text.Substring(index * 77, 77)
     End Function
@@ -14,7 +8,7 @@ Public Class TypingTests
     Sub ATypedKeyOverwritesTheCharacterUnderTheCaret()
         UiHelper.Run(
             Sub(f)
-                AddStaff(f)
+                UiHelper.AddSixStringStaff(f)
                 Dim before As String = f.TabTextBox.Text
                 f.TabTextBox.Select(5 * 77 + 10, 0)
                 UiHelper.Press(f.TabTextBox, Keys.D5, "5"c)
@@ -26,7 +20,7 @@ Public Class TypingTests
     Sub SpaceBackspaceAndDeleteMoveTheBarsNotesButNotItsBarLine()
         UiHelper.Run(
             Sub(f)
-                AddStaff(f)
+                UiHelper.AddSixStringStaff(f)
                 f.TabTextBox.Select(5 * 77 + 20, 0)
                 f.AddScaleToolStripMenuItem.PerformClick()
                 f.TabTextBox.Select(5 * 77 + 10, 0)
@@ -49,7 +43,7 @@ Public Class TypingTests
     Sub KeysOffTheStaffOnlyMoveTheCaretToItsNextColumn()
         UiHelper.Run(
             Sub(f)
-                AddStaff(f)
+                UiHelper.AddSixStringStaff(f)
                 Dim sheet As String = f.TabTextBox.Text
                 f.TabTextBox.Select(5 * 77 + 1, 0)
                 UiHelper.Press(f.TabTextBox, Keys.D5, "5"c)
@@ -65,7 +59,7 @@ Public Class TypingTests
     Sub EnterAndTabChangeNothing()
         UiHelper.Run(
             Sub(f)
-                AddStaff(f)
+                UiHelper.AddSixStringStaff(f)
                 Dim sheet As String = f.TabTextBox.Text
                 f.TabTextBox.Select(5 * 77 + 10, 0)
                 UiHelper.Press(f.TabTextBox, Keys.Enter, ChrW(13))
@@ -76,13 +70,9 @@ Public Class TypingTests
 
     <Fact>
     Sub AReadOnlySheetTakesNoKey()
-        Dim file As String = Path.GetTempFileName()
-        IO.File.WriteAllText(file, String.Concat(Enumerable.Repeat("e |----5----|" & vbCrLf, 4)))
         UiHelper.Run(
             Sub(f)
-                UiHelper.AnswerFile(file)
-                UiHelper.Answer("OK")
-                f.OpenToolStripMenuItem.PerformClick()
+                UiHelper.OpenUnknownFile(f, String.Concat(Enumerable.Repeat("e |----5----|" & vbCrLf, 4)), "OK")
                 Dim sheet As String = f.TabTextBox.Text
                 f.TabTextBox.Select(20, 0)
                 UiHelper.Press(f.TabTextBox, Keys.D5, "5"c)

@@ -17,10 +17,10 @@ Module UiHelper
 
     ''' <summary>
     ''' Shows a new FormMain on a new thread, runs body with it and disposes of it without the
-    ''' closing prompt. Settings start empty unless keepSettings is set. A message that starts
+    ''' closing prompt. Settings start empty. A message that starts
     ''' with "error in", or a dialog that no answer was queued for, fails the test.
     ''' </summary>
-    Sub Run(ByVal body As Action(Of FormMain), Optional ByVal keepSettings As Boolean = False)
+    Sub Run(ByVal body As Action(Of FormMain))
         Dim failure As Exception = Nothing
         Dim worker As New Threading.Thread(
             Sub()
@@ -28,7 +28,7 @@ Module UiHelper
                 Try
                     Messages.Clear()
                     Answers.Clear()
-                    If Not keepSettings Then ClearSettings()
+                    ClearSettings()
                     AddHandler ticker.Tick, AddressOf Tick
                     ticker.Start()
                     Dim f As New FormMain()
@@ -99,6 +99,28 @@ Module UiHelper
         Next
         Return rows & Blank
     End Function
+
+    ''' <summary>Strings > Guitar > Six, then Edit > Add Tablature Staff: a staff whose first row is row 5.</summary>
+    Sub AddSixStringStaff(ByVal f As FormMain)
+        f.SixToolStripMenuItem2.PerformClick()
+        f.AddScaleToolStripMenuItem1.PerformClick()
+    End Sub
+
+    ''' <summary>The Strings entries, bass four to twelve, then guitar six to twelve.</summary>
+    Function StringEntries(ByVal f As FormMain) As ToolStripMenuItem()
+        Return {f.FourToolStripMenuItem1, f.FiveToolStripMenuItem1, f.SixToolStripMenuItem1, f.SevenToolStripMenuItem1,
+                f.EightToolStripMenuItem1, f.TwelveToolStripMenuItem2, f.SixToolStripMenuItem2, f.SevenToolStripMenuItem2,
+                f.EightToolStripMenuItem, f.TwelveToolStripMenuItem1}
+    End Function
+
+    ''' <summary>Opens a file of text that is no sheet and answers the read-only question with caption.</summary>
+    Sub OpenUnknownFile(ByVal f As FormMain, ByVal text As String, ByVal caption As String)
+        Dim file As String = Path.GetTempFileName()
+        IO.File.WriteAllText(file, text)
+        AnswerFile(file)
+        Answer(caption)
+        f.OpenToolStripMenuItem.PerformClick()
+    End Sub
 
     ''' <summary>
     ''' Presses a key in box as the keyboard does: key down, the character it types (if any), key up.
