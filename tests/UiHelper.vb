@@ -16,9 +16,9 @@ Module UiHelper
     Public ReadOnly Messages As New List(Of String)
 
     ''' <summary>
-    ''' Shows a new FormMain on a new thread, runs body with it and disposes of it without the
-    ''' closing prompt. Settings start empty. A message that starts
-    ''' with "error in", or a dialog that no answer was queued for, fails the test.
+    ''' Shows a new FormMain on a new thread, with no stored settings, runs body with it and
+    ''' disposes of it without the closing prompt. A message that starts with "error in", or a
+    ''' dialog that no answer was queued for, fails the test.
     ''' </summary>
     Sub Run(ByVal body As Action(Of FormMain))
         Dim failure As Exception = Nothing
@@ -49,7 +49,7 @@ Module UiHelper
         Assert.DoesNotContain(Messages, Function(m) m.StartsWith("error in") OrElse m = "unanswered")
     End Sub
 
-    Sub ClearSettings()
+    Private Sub ClearSettings()
         Try
             DeleteSetting("Tab Writer")
         Catch ex As ArgumentException
