@@ -410,7 +410,7 @@ Type1:
         T1 = 0
         T1 = InStr(FileTitle, IO.Path.DirectorySeparatorChar)
         If T1 <> 0 Then
-            ' Each pass drops everything up to the first "\", so "C:\Tabs\song" becomes
+            ' Each pass drops everything up to the first folder separator, so "C:\Tabs\song" becomes
             ' "Tabs\song" and then "song".
             Do
                 ii = Len(FileTitle)

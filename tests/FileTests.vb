@@ -1,19 +1,15 @@
 Public Class FileTests
 
-    Private Shared Function TempSheet() As String
-        Return Path.Combine(Path.GetTempPath(), "tw-" & Guid.NewGuid().ToString("N") & ".twf")
-    End Function
-
     ''' <summary>A saved sheet: a blank row, the header row with this code and version, two blank rows.</summary>
     Private Shared Function SavedSheet(ByVal code As String, ByVal version As String) As String
-        Dim file As String = TempSheet()
+        Dim file As String = UiHelper.TempSheet()
         IO.File.WriteAllText(file, UiHelper.Blank & (code & " " & version).PadRight(75) & vbCrLf & UiHelper.Blank & UiHelper.Blank)
         Return file
     End Function
 
     <Fact>
     Sub SaveAsEditSaveAndOpenKeepTheStringCodeAndTheEdits()
-        Dim file As String = TempSheet()
+        Dim file As String = UiHelper.TempSheet()
         UiHelper.Run(
             Sub(f)
                 f.EightToolStripMenuItem.PerformClick()
@@ -50,8 +46,8 @@ Public Class FileTests
 
     <Fact>
     Sub RepeatedSavesKeepEveryRow()
-        Dim first As String = TempSheet()
-        Dim second As String = TempSheet()
+        Dim first As String = UiHelper.TempSheet()
+        Dim second As String = UiHelper.TempSheet()
         UiHelper.Run(
             Sub(f)
                 f.FourToolStripMenuItem1.PerformClick()

@@ -1,9 +1,5 @@
 Public Class SheetTests
 
-    Private Shared Function Field(ByVal f As FormMain, ByVal name As String) As Object
-        Return UiHelper.Field(f, name)
-    End Function
-
     <Fact>
     Sub NewAsksToSaveChangesThenGivesABlankSheet()
         UiHelper.Run(
@@ -33,7 +29,7 @@ Public Class SheetTests
                     entries(i).PerformClick()
                     Assert.Equal(codes(i), f.StringsLbl.Text)
                     Assert.Equal(codes(i), f.StringNumTextBox.Text)
-                    Assert.Equal(codes(i).Substring(1), Field(f, "InstType"))
+                    Assert.Equal(codes(i).Substring(1), UiHelper.Field(f, "InstType"))
                     For j As Integer = 0 To entries.Length - 1
                         Assert.Equal(i = j, entries(j).Checked)
                     Next

@@ -33,7 +33,7 @@ Public Class StartTests
 
     <Fact>
     Sub ClosingWithChangesAndYesSavesTheSheet()
-        Dim file As String = Path.Combine(Path.GetTempPath(), "tw-" & Guid.NewGuid().ToString("N") & ".twf")
+        Dim file As String = UiHelper.TempSheet()
         UiHelper.Run(
             Sub(f)
                 f.FiveToolStripMenuItem1.PerformClick()

@@ -106,6 +106,11 @@ Module UiHelper
         f.AddScaleToolStripMenuItem1.PerformClick()
     End Sub
 
+    ''' <summary>A new file name for a sheet in the temporary folder.</summary>
+    Function TempSheet() As String
+        Return Path.Combine(Path.GetTempPath(), "tw-" & Guid.NewGuid().ToString("N") & ".twf")
+    End Function
+
     ''' <summary>The Strings entries, bass four to twelve, then guitar six to twelve.</summary>
     Function StringEntries(ByVal f As FormMain) As ToolStripMenuItem()
         Return {f.FourToolStripMenuItem1, f.FiveToolStripMenuItem1, f.SixToolStripMenuItem1, f.SevenToolStripMenuItem1,
