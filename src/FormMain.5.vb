@@ -667,9 +667,10 @@ ErrorInCode:
             '--------------------
             TabTextBox.DeselectAll()
             ' MsgBox returns 1 for OK. OK keeps the text open as read-only with saving and editing
-            ' menus disabled. Cancel clears the sheet and leaves.
+            ' menus disabled. Cancel clears the sheet and its file name and leaves.
             ans = MsgBox(msga, MsgBoxStyle.OkCancel)
             If ans = 1 Then
+                FileTitle = GetFileNameWithoutExtension(saveFileName)
                 saveFileName = ""
                 Me.Text = "Tab Writer - " & FileTitle & " (Read Only)"
                 DisableBox = True
@@ -678,7 +679,7 @@ ErrorInCode:
                 SaveAsToolStripMenuItem.Enabled = False
                 EditToolStripMenuItem.Enabled = False
                 SetupToolStripMenuItem.Enabled = False
-            Else : Me.Text = "Tab Writer - New Tab Writer File" : TabTextBox.Clear() : ChangeLbl.Text = "0" : Exit Sub
+            Else : Me.Text = "Tab Writer - New Tab Writer File" : TabTextBox.Clear() : FileNameLbl.Text = "" : ChangeLbl.Text = "0" : Exit Sub
             End If
             TabTextBox.SelectionStart = 77
         Else

@@ -91,9 +91,9 @@ Public Class FileTests
     Sub AnUnknownFileOpensReadOnly()
         UiHelper.Run(
             Sub(f)
-                UiHelper.OpenUnknownFile(f, "not a sheet" & vbCrLf, "OK")
+                Dim file As String = UiHelper.OpenUnknownFile(f, "not a sheet" & vbCrLf, "OK")
                 Assert.Equal("not a sheet" & vbCrLf, f.TabTextBox.Text)
-                Assert.EndsWith("(Read Only)", f.Text)
+                Assert.Equal("Tab Writer - " & Path.GetFileNameWithoutExtension(file) & " (Read Only)", f.Text)
                 Assert.All({f.SaveToolStripMenuItem, f.SaveAsToolStripMenuItem, f.EditToolStripMenuItem, f.SetupToolStripMenuItem},
                            Sub(item) Assert.False(item.Enabled))
                 Assert.Equal({"Unknown tablature has been loaded, select OK to open the tablature in read only mode"}, UiHelper.Messages)

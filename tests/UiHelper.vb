@@ -118,14 +118,18 @@ Module UiHelper
                 f.EightToolStripMenuItem, f.TwelveToolStripMenuItem1}
     End Function
 
-    ''' <summary>Opens a file of text that is no sheet and answers the read-only question with caption.</summary>
-    Sub OpenUnknownFile(ByVal f As FormMain, ByVal text As String, ByVal caption As String)
+    ''' <summary>
+    ''' Opens a new file of text that is no sheet, answers the read-only question with caption and
+    ''' returns the file's path.
+    ''' </summary>
+    Function OpenUnknownFile(ByVal f As FormMain, ByVal text As String, ByVal caption As String) As String
         Dim file As String = Path.GetTempFileName()
         IO.File.WriteAllText(file, text)
         AnswerFile(file)
         Answer(caption)
         f.OpenToolStripMenuItem.PerformClick()
-    End Sub
+        Return file
+    End Function
 
     ''' <summary>
     ''' Presses a key in box as the keyboard does: key down, the character it types (if any), key up.
