@@ -411,6 +411,8 @@ zippy:
         ' got.
         e.Graphics.MeasureString(Mid(TabTextBox.Text, a + 1), ffont, New SizeF(linewidth, lineheight), whichway, charsonpage, linesfilled) 'what will actually fit
         e.Graphics.DrawString(Mid(TabTextBox.Text, a + 1), ffont, Brushes.Black, rectprintarea, whichway) 'print it
+        ffont.Dispose()
+        whichway.Dispose()
         a += charsonpage 'increment by the amount which was actually printed
         If a < TabTextBox.Text.Length Then 'print next page? (Text are the documents contents and .length obviously its length)
             e.HasMorePages = True

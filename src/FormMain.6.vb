@@ -198,7 +198,8 @@ err_Renamed:                                                    'MSG BOX ERROR
         PositionEnd = False
 
         ' The loop has no exit test of its own. It ends only when the end of text is reached with
-        ' no paragraphs pending, or through the error handler.
+        ' no paragraphs pending or no string count of 4 or 6 to reinstate their bars with, or
+        ' through the error handler.
         Do
             If DeletingPass = False Then
                 TabTextBox.SelectionStart = PositionStart   'START FINDING EACH LINE IN PARAGRAPH
@@ -222,7 +223,8 @@ err_Renamed:                                                    'MSG BOX ERROR
 
             ' Selecting past the end of the text gives an empty string, which marks the end. Save
             ' As is used so the converted sheet can get a new name and the old file can be kept.
-            If TempText = "" And LineCounter = 0 Then   'WHEN AT END OF FILE
+            ' Without a converted string count no pass reinstates bars, so the first end is final.
+            If TempText = "" And (LineCounter = 0 Or Not CheckedUpgrade) Then   'WHEN AT END OF FILE
                 SaveFileAs()   'DO NOT JUST SAVE SO USER CAN MAKE COPY OF OLD FILE
                 MsgBox(msge, MsgBoxStyle.Information)
                 Exit Sub
