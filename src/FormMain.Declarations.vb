@@ -24,10 +24,6 @@ Partial Public Class FormMain
 
     'Alternate play
     Dim NumberOfRepeats As Single = 0
-    ''' <summary>
-    ''' Assigning the text "0" to a Single relies on implicit conversion, which compiles only with
-    ''' Option Strict Off. The conversion happens at run time and yields 0.
-    ''' </summary>
     Dim Repeats As Single = "0"
     Dim RepeatTest As String = ""
     Dim Num As Boolean = False
@@ -36,10 +32,6 @@ Partial Public Class FormMain
 
     'MsgBoxes to alert user to potential errors
     Dim msga As String = "Unknown tablature has been loaded, select OK to open the tablature in read only mode"
-    ''' <summary>
-    ''' Dim at class level makes these message fields Private to FormMain, and each form instance
-    ''' holds its own copy. Another form that needs the same wording cannot read them from here.
-    ''' </summary>
     Dim msgb As String = "You must select a string number for this tablature to complete the upgrade"
     Dim msgc As String = "You must select your number of strings to add a staff"
     Dim msgd As String = "You must select your number of strings to add a divider"
@@ -54,11 +46,6 @@ Partial Public Class FormMain
     Dim msgm As String = "You must enter a number"
     Dim msgn As String = "You can not remove the first or last divider"
 
-    ''' <summary>
-    ''' The control fields below have no initializer, so they stay Nothing until something assigns
-    ''' them. Any setup that touches a control must therefore come after the InitializeComponent
-    ''' call.
-    ''' </summary>
     Public Sub New()
 
         'This call is required by the Windows Form Designer.

@@ -5,12 +5,7 @@ Partial Public Class FormMain
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        ' Try/Finally makes sure the base form's Dispose still runs even if disposing the
-        ' component container throws.
         Try
-            ' components stays Nothing when the designer placed no component that needs the
-            ' container. disposing is False when called from the finalizer, where other managed
-            ' objects must not be touched.
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If
@@ -22,11 +17,6 @@ Partial Public Class FormMain
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    ''' <summary>
-    ''' WithEvents lets handlers attach through Handles clauses, and assigning a new control to one
-    ''' of these fields moves those handlers to the new control. Friend makes the controls reachable
-    ''' from any code in the same assembly.
-    ''' </summary>
     Friend WithEvents TabTextBox As System.Windows.Forms.TextBox
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
     Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -96,20 +86,12 @@ Partial Public Class FormMain
 
 #Region "Variables"
 
-    ''' <summary>
-    ''' Public fields can be read and changed by any code holding this form. Numeric fields start at
-    ''' 0, Boolean fields at False, and String fields at Nothing until first assigned, so code
-    ''' reading a string before then must allow for Nothing.
-    ''' </summary>
     Public PX As Single
     Public PY As Single
     Public PSize As String
 
     'File Saving and Loading Variables
     Dim FileTitle As String
-    ''' <summary>
-    ''' Dim at class level makes a field Private, so these are visible only inside FormMain.
-    ''' </summary>
     Dim saveFileName As String
     Dim strCommandLine As String
 
@@ -125,9 +107,6 @@ Partial Public Class FormMain
 
     'Key Presses
     Public Backspace As Boolean
-    ''' <summary>
-    ''' These Dim flags are Private, unlike the Public Backspace and Delete flags beside them.
-    ''' </summary>
     Dim ChkKey As Boolean
     Dim CtrlKey As Boolean
     Public Delete As Boolean
@@ -137,9 +116,6 @@ Partial Public Class FormMain
     Public KeyType As String
 
     Public Space As Boolean
-    ''' <summary>
-    ''' In VB.NET all three names take the Integer type from the one As clause.
-    ''' </summary>
     Dim T1, T2, T3 As Integer
     Dim T4 As String
 
