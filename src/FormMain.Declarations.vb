@@ -31,20 +31,20 @@ Partial Public Class FormMain
     Dim StopPlaying As Single = 0
 
     'MsgBoxes to alert user to potential errors
-    Dim msga As String = "Unknown tablature has been loaded, select OK to open the tablature in read only mode"
-    Dim msgb As String = "You must select a string number for this tablature to complete the upgrade"
-    Dim msgc As String = "You must select your number of strings to add a staff"
-    Dim msgd As String = "You must select your number of strings to add a divider"
-    Dim msge As String = "Your tablature file has been upgraded to the latest version"
-    Dim msgf As String = "Place the cursor on the top line of the staff you want to add the divider to"
-    Dim msgg As String = "You must select your number of strings before removing a divider"
-    Dim msgh As String = "Your tablature file has been upgraded to the latest version with a new name"
-    Dim msgi As String = "You can not remove the first line of the tablature"
-    Dim msgj As String = "Your tablature file has not been upgraded"
-    Dim msgk As String = "You can not remove any line of the tablature staff"
-    Dim msgl As String = "You can not add any lines to the tablature staff"
-    Dim msgm As String = "You must enter a number"
-    Dim msgn As String = "You can not remove the first or last divider"
+    Dim msgUnknownTab As String = "Unknown tablature has been loaded, select OK to open the tablature in read only mode"
+    Dim msgUpgradeNeedsStrings As String = "You must select a string number for this tablature to complete the upgrade"
+    Dim msgStaffNeedsStrings As String = "You must select your number of strings to add a staff"
+    Dim msgDividerNeedsStrings As String = "You must select your number of strings to add a divider"
+    Dim msgUpgraded As String = "Your tablature file has been upgraded to the latest version"
+    Dim msgDividerNeedsTopLine As String = "Place the cursor on the top line of the staff you want to add the divider to"
+    Dim msgRemoveDividerNeedsStrings As String = "You must select your number of strings before removing a divider"
+    Dim msgUpgradedNewName As String = "Your tablature file has been upgraded to the latest version with a new name"
+    Dim msgRemoveFirstLine As String = "You can not remove the first line of the tablature"
+    Dim msgNotUpgraded As String = "Your tablature file has not been upgraded"
+    Dim msgRemoveStaffLine As String = "You can not remove any line of the tablature staff"
+    Dim msgAddStaffLine As String = "You can not add any lines to the tablature staff"
+    Dim msgNotANumber As String = "You must enter a number"
+    Dim msgRemoveOuterDivider As String = "You can not remove the first or last divider"
 
     Public Sub New()
 

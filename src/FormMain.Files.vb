@@ -214,7 +214,7 @@ ErrorInCode:
         ' T2 is set to 1 when an opened file had no recognised string code. Dividers cannot be
         ' removed until a file with a valid header is opened.
         If T2 = 1 Then
-            MsgBox(msgg, MsgBoxStyle.Information)
+            MsgBox(msgRemoveDividerNeedsStrings, MsgBoxStyle.Information)
             Exit Sub
         End If
         Dim g As Single, f As Single
@@ -233,8 +233,8 @@ ErrorInCode:
         ' the "f <= 2" check, so the command is refused. Only f from 3 to 73 goes ahead, which
         ' keeps the caret away from both ends of a row.
         f = InStr(st, vbCr)
-        If f > 73 Then MsgBox(msgn, MsgBoxStyle.Information) : Exit Sub
-        If f <= 2 Then MsgBox(msgn, MsgBoxStyle.Information) : Exit Sub
+        If f > 73 Then MsgBox(msgRemoveOuterDivider, MsgBoxStyle.Information) : Exit Sub
+        If f <= 2 Then MsgBox(msgRemoveOuterDivider, MsgBoxStyle.Information) : Exit Sub
         'get string number entry
         st2 = StringsLbl.Text
         ' Only the first character of the string code is used: "X" means 12 strings, and any other
@@ -668,7 +668,7 @@ ErrorInCode:
             TabTextBox.DeselectAll()
             ' MsgBox returns 1 for OK. OK keeps the text open as read-only with saving and editing
             ' menus disabled. Cancel clears the sheet and its file name and leaves.
-            ans = MsgBox(msga, MsgBoxStyle.OkCancel)
+            ans = MsgBox(msgUnknownTab, MsgBoxStyle.OkCancel)
             If ans = 1 Then
                 FileTitle = GetFileNameWithoutExtension(saveFileName)
                 saveFileName = ""

@@ -378,18 +378,18 @@ oops:
             SaveFile()
             GoTo Type1
         End If
-        ' Saving only happens when Upgrade or T2 is 0. Otherwise msgb is shown and nothing is
+        ' Saving only happens when Upgrade or T2 is 0. Otherwise msgUpgradeNeedsStrings is shown and nothing is
         ' saved or retitled.
         If T2 = 0 Then
             SaveFile()
             GoTo Type1
         End If
-        MsgBox(msgb, MsgBoxStyle.Information)
+        MsgBox(msgUpgradeNeedsStrings, MsgBoxStyle.Information)
         Exit Sub
 Type1:
         If Upgrade = 1 Then
-            MsgBox(msge, MsgBoxStyle.Information)
-            ' Clearing Upgrade means msge shows after one save only.
+            MsgBox(msgUpgraded, MsgBoxStyle.Information)
+            ' Clearing Upgrade means msgUpgraded shows after one save only.
             Upgrade = 0
         End If
         saveFileName = FileNameLbl.Text

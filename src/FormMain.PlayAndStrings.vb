@@ -527,10 +527,10 @@ Err_TwelveToolStripMenuItem2_Click:
                     TabTextBox.Paste()
                 Next
             Else
-                MsgBox(msgl, MsgBoxStyle.Information)
+                MsgBox(msgAddStaffLine, MsgBoxStyle.Information)
             End If
         Else
-            MsgBox(msgm, MsgBoxStyle.Information)
+            MsgBox(msgNotANumber, MsgBoxStyle.Information)
         End If
 
         Exit Sub

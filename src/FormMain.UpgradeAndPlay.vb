@@ -22,7 +22,7 @@ Partial Public Class FormMain
             If T2 = 0 Then           'T2 = empty so can save
                 SaveFileAs()
             Else
-                MsgBox(msgb, MsgBoxStyle.Information)   'msg box
+                MsgBox(msgUpgradeNeedsStrings, MsgBoxStyle.Information)   'msg box
                 Exit Sub
             End If
 
@@ -32,12 +32,12 @@ Partial Public Class FormMain
         ' then stays pending and the previous name is put back.
         If FileNameLbl.Text = "" Then  'ASSUMMES CANCEL BUTTON PUSHED
             If Upgrade = 1 Then   'DOES NOT UPGRADE IF CANCEL PUSHED AT SAVE AS
-                MsgBox(msgj, MsgBoxStyle.Information)
+                MsgBox(msgNotUpgraded, MsgBoxStyle.Information)
             End If
             FileNameLbl.Text = REALTITLE  'unchanges the name of the file as user cancelled this save
         Else
             If Upgrade = 1 Then  'UPGRADE SUCCESSFUL
-                MsgBox(msgh, MsgBoxStyle.Information)
+                MsgBox(msgUpgradedNewName, MsgBoxStyle.Information)
                 Upgrade = 0
             End If
             REALTITLE = FileNameLbl.Text  'title = correct new file name
@@ -110,7 +110,7 @@ err_Renamed:                                                    'MSG BOX ERROR
 
         ' A cursor within the first 75 characters has no line above it, so nothing is removed.
         If CursLoc <= 75 Then                                   'EXIT SUB IF THERE IS NO LINE ABOVE CHECKED LINE
-            MsgBox(msgi, MsgBoxStyle.Information)
+            MsgBox(msgRemoveFirstLine, MsgBoxStyle.Information)
             Exit Sub
         End If
 
@@ -147,7 +147,7 @@ err_Renamed:                                                    'MSG BOX ERROR
         Else
             TabTextBox.DeselectAll()
 
-            MsgBox(msgk, MsgBoxStyle.Information)
+            MsgBox(msgRemoveStaffLine, MsgBoxStyle.Information)
         End If
         Exit Sub
 err_Renamed:                                                    'MSG BOX ERROR
@@ -226,7 +226,7 @@ err_Renamed:                                                    'MSG BOX ERROR
             ' Without a converted string count no pass reinstates bars, so the first end is final.
             If TempText = "" And (LineCounter = 0 Or Not CheckedUpgrade) Then   'WHEN AT END OF FILE
                 SaveFileAs()   'DO NOT JUST SAVE SO USER CAN MAKE COPY OF OLD FILE
-                MsgBox(msge, MsgBoxStyle.Information)
+                MsgBox(msgUpgraded, MsgBoxStyle.Information)
                 Exit Sub
 
             End If
