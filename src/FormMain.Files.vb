@@ -75,8 +75,8 @@ ErrorInCode:
 
         VerTextBox.SelectAll()
         VerTextBox.Copy()
-        ' Offsets 80 to 82 hold the three-character version. Open reads this field into T4 and
-        ' compares it with Version.
+        ' Offsets 80 to 82 hold the three-character version. Open reads this field into FileVersion
+        ' and compares it with Version.
         TabTextBox.SelectionStart = 80
         TabTextBox.SelectionLength = 3
         TabTextBox.Paste()
@@ -211,9 +211,9 @@ ErrorInCode:
     Private Sub RemoveTablatureDividerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoveTablatureDividerToolStripMenuItem.Click
 
         On Error GoTo ErrorInCode
-        ' T2 is set to 1 when an opened file had no recognised string code. Dividers cannot be
-        ' removed until a file with a valid header is opened.
-        If T2 = 1 Then
+        ' NoStringCount is set to 1 when an opened file had no recognised string code. Dividers
+        ' cannot be removed until a file with a valid header is opened.
+        If NoStringCount = 1 Then
             MsgBox(msgRemoveDividerNeedsStrings, MsgBoxStyle.Information)
             Exit Sub
         End If
@@ -348,7 +348,7 @@ ErrorInCode:
         st = TabTextBox.SelectedText
         TabTextBox.SelectionStart = 80
         TabTextBox.SelectionLength = 3
-        T4 = TabTextBox.SelectedText
+        FileVersion = TabTextBox.SelectedText
         ' A code with a blank second character has no instrument letter. "4 " and "5 " are read as
         ' bass, and "6 ", "7 ", "8 " and "X " as guitar. Bass with 6, 7, 8 or 12 strings is
         ' matched only with an explicit "B".
@@ -648,7 +648,7 @@ ErrorInCode:
 
         'no inst Type found---
         If T1 = 0 Then
-            T2 = 1
+            NoStringCount = 1
             '-----Inst Type not already set, set-----
             InstType = "a"
             btnAltPlay.Visible = False
@@ -711,7 +711,7 @@ ErrorInCode:
             End If 'saveFilename=""
             saveFileName = ""
             Me.Text = "Tab Writer - " & FileTitle
-            T2 = 0
+            NoStringCount = 0
             TabTextBox.DeselectAll()
             ' This removes the header row from view after its fields were read. SaveFileAs puts it
             ' back on save.
@@ -723,19 +723,19 @@ ErrorInCode:
             ' here.
             ChangeLbl.Text = "0"
             '---cater for version backward/forward compatibility---
-            If T4 <> Version Then
+            If FileVersion <> Version Then
                 ' An older or blank version is raised to the current one, and the sheet is marked
                 ' changed so the next save writes the new stamp. A newer version is kept as it is,
                 ' so saving does not lower it.
-                If T4 = "   " Or T4 < Version Then
+                If FileVersion = "   " Or FileVersion < Version Then
                     VerTextBox.Text = Version
                     ChangeLbl.Text = 1
-                ElseIf T4 > Version Then
-                    VerTextBox.Text = T4
+                ElseIf FileVersion > Version Then
+                    VerTextBox.Text = FileVersion
                     MsgBox("The tablature sheet you are loading was created in a newer version of Tab Writer.  Consider installing the newest version.", MsgBoxStyle.Information)
 
                 End If
-            Else : VerTextBox.Text = T4
+            Else : VerTextBox.Text = FileVersion
             End If
         End If 'T1=0
         ' The path is kept in FileNameLbl and FileTitle, so this field is cleared once opening

@@ -378,9 +378,9 @@ oops:
             SaveFile()
             GoTo Type1
         End If
-        ' Saving only happens when Upgrade or T2 is 0. Otherwise msgUpgradeNeedsStrings is shown and nothing is
-        ' saved or retitled.
-        If T2 = 0 Then
+        ' Saving only happens when Upgrade or NoStringCount is 0. Otherwise msgUpgradeNeedsStrings is
+        ' shown and nothing is saved or retitled.
+        If NoStringCount = 0 Then
             SaveFile()
             GoTo Type1
         End If

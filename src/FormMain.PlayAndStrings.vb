@@ -209,7 +209,7 @@ Err_RepeatCheck:
         StringsLbl.Text = "4B"
         StringNumTextBox.Text = "4B"
         InstType = "B"
-        T2 = 0
+        NoStringCount = 0
         ChangeLbl.Text = "1"
 
         'Unchecks the boxes of the instruments that are not selected
@@ -241,7 +241,7 @@ Err_FourToolStripMenuItem1_Click:
         StringNumTextBox.Text = "5B"
 
         InstType = "B"
-        T2 = 0
+        NoStringCount = 0
         ChangeLbl.Text = "1"
         FourToolStripMenuItem1.Checked = False
         SixToolStripMenuItem1.Checked = False
@@ -269,7 +269,7 @@ Err_FiveToolStripMenuItem1_Click:
         StringsLbl.Text = "6B"
         StringNumTextBox.Text = "6B"
         InstType = "B"
-        T2 = 0
+        NoStringCount = 0
         ChangeLbl.Text = "1"
         FourToolStripMenuItem1.Checked = False
         FiveToolStripMenuItem1.Checked = False
@@ -295,7 +295,7 @@ Err_SixToolStripMenuItem1_Click:
         StringsLbl.Text = "7B"
         StringNumTextBox.Text = "7B"
         InstType = "B"
-        T2 = 0
+        NoStringCount = 0
         ChangeLbl.Text = "1"
         FourToolStripMenuItem1.Checked = False
         FiveToolStripMenuItem1.Checked = False
@@ -322,7 +322,7 @@ Err_SevenToolStripMenuItem1_Click:
         StringsLbl.Text = "8G"
         StringNumTextBox.Text = "8G"
         InstType = "G"
-        T2 = 0
+        NoStringCount = 0
         ChangeLbl.Text = "1"
         FourToolStripMenuItem1.Checked = False
         FiveToolStripMenuItem1.Checked = False
@@ -351,7 +351,7 @@ Err_EightToolStripMenuItem_Click:
         StringsLbl.Text = "XG"
         StringNumTextBox.Text = "XG"
         InstType = "G"
-        T2 = 0
+        NoStringCount = 0
         ChangeLbl.Text = "1"
         FourToolStripMenuItem1.Checked = False
         FiveToolStripMenuItem1.Checked = False
@@ -378,7 +378,7 @@ Err_TwelveToolStripMenuItem1_Click:
         StringsLbl.Text = "6G"
         StringNumTextBox.Text = "6G"
         InstType = "G"
-        T2 = 0
+        NoStringCount = 0
         ChangeLbl.Text = "1"
         FourToolStripMenuItem1.Checked = False
         FiveToolStripMenuItem1.Checked = False
@@ -403,7 +403,7 @@ Err_SixToolStripMenuItem2_Click:
         StringsLbl.Text = "7G"
         StringNumTextBox.Text = "7G"
         InstType = "G"
-        T2 = 0
+        NoStringCount = 0
         ChangeLbl.Text = "1"
         FourToolStripMenuItem1.Checked = False
         FiveToolStripMenuItem1.Checked = False
@@ -426,7 +426,7 @@ Err_SevenToolStripMenuItem2_Click:
         StringsLbl.Text = "8B"
         StringNumTextBox.Text = "8B"
         InstType = "B"
-        T2 = 0
+        NoStringCount = 0
         ChangeLbl.Text = "1"
         FourToolStripMenuItem1.Checked = False
         FiveToolStripMenuItem1.Checked = False
@@ -450,7 +450,7 @@ Err_EightToolStripMenuItem1_Click:
         StringsLbl.Text = "XB"
         StringNumTextBox.Text = "XB"
         InstType = "B"
-        T2 = 0
+        NoStringCount = 0
         ChangeLbl.Text = "1"
         FourToolStripMenuItem1.Checked = False
         FiveToolStripMenuItem1.Checked = False

@@ -5,8 +5,8 @@ Partial Public Class FormMain
     Private Sub AddScaleToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddScaleToolStripMenuItem1.Click
         On Error GoTo zippy
 
-        ' When T2 is 1, only msgStaffNeedsStrings is shown and no scale is added.
-        If T2 = 1 Then
+        ' When NoStringCount is 1, only msgStaffNeedsStrings is shown and no scale is added.
+        If NoStringCount = 1 Then
             'if text limit is exceeded, then clicking the button will return an error if the tabtextbox doesn't have enough room to put the scale characters into it when they are pasted. Using a timer to co-ordinate the addition of sections when the allowed length is exceeded so therefore it should not be possible to click the add scale button as its hidden
             ' any other length could result in an Instnum divide by 0 error if section lengths are edited, therefore the add scale button should be hidden until the text is reset. However I want to see what happens if its not. I think that it may be possible to select all text and copy it but perhaps not, therefore make it impossible to add a scale furthermore once fully written, it doesn't make sence to be widening the page and scale numbers would not fit.
             MsgBox(msgStaffNeedsStrings, MsgBoxStyle.Information)
@@ -276,7 +276,7 @@ zippy:
         Dim SingChar As Single
 
         ' Here the handler shows msgDividerNeedsStrings and stops before anything is copied to the clipboard.
-        If T2 = 1 Then
+        If NoStringCount = 1 Then
             'if text limit is exceeded, then clicking the button will return an error if the tabtextbox doesn't have enough room to put the scale characters into it when they are pasted. Using a timer to co-ordinate the addition of sections when the allowed length is exceeded so therefore it should not be possible to click the add scale button as its hidden
             ' any other length could result in an Instnum divide by 0 error if section lengths are edited, therefore the add scale button should be hidden until the text is reset. However I want to see what happens if its not. I think that it may be possible to select all text and copy it but perhaps not, therefore make it impossible to add a scale furthermore once fully written, it doesn't make sence to be widening the page and scale numbers would not fit.
             MsgBox(msgDividerNeedsStrings, MsgBoxStyle.Information)

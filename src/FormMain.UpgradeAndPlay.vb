@@ -3,7 +3,8 @@ Partial Public Class FormMain
 
     ''' <summary>
     ''' Saves under a new name and shows the name without folder and extension in the title bar.
-    ''' While Upgrade is 1 it saves only when T2 is 0, and a successful save clears Upgrade.
+    ''' While Upgrade is 1 it saves only when NoStringCount is 0, and a successful save clears
+    ''' Upgrade.
     ''' </summary>
     Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
 
@@ -19,7 +20,7 @@ Partial Public Class FormMain
             SaveFileAs()
         Else
 
-            If T2 = 0 Then           'T2 = empty so can save
+            If NoStringCount = 0 Then           'NoStringCount = empty so can save
                 SaveFileAs()
             Else
                 MsgBox(msgUpgradeNeedsStrings, MsgBoxStyle.Information)   'msg box

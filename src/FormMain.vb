@@ -116,8 +116,8 @@ Partial Public Class FormMain
     Public KeyType As String
 
     Public Space As Boolean
-    Dim T1, T2, T3 As Integer
-    Dim T4 As String
+    Dim T1, NoStringCount As Integer
+    Dim FileVersion As String
 
     'Repeat Sectons
     Public CursorLocation As Integer
