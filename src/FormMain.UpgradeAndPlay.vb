@@ -10,7 +10,7 @@ Partial Public Class FormMain
 
         'GIVES THE USER THE OPPORTUNITY TO SAVE THE EXISTING FILE UNDER A NEW NAME
 
-        On Error GoTo err_Renamed
+        On Error GoTo ErrorInCode
         Dim REALTITLE As String
         Dim LoopCounter As Integer
 
@@ -87,7 +87,7 @@ Partial Public Class FormMain
 
         Exit Sub
 
-err_Renamed:                                                    'MSG BOX ERROR
+ErrorInCode:                                                    'MSG BOX ERROR
         MsgBox("error in SaveAsToolStripMenuItem_Click", MsgBoxStyle.Critical)
     End Sub
 
@@ -97,7 +97,7 @@ err_Renamed:                                                    'MSG BOX ERROR
     ''' </summary>
     Private Sub RemoveLineToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoveLineToolStripMenuItem.Click
 
-        On Error GoTo err_Renamed
+        On Error GoTo ErrorInCode
         '-------------------------------------------------------------------------------------------------------------
         'PURPOSE = SCANS A LINE FOR MUSICAL NOTES AND ONLY CONTINUES ON IF NO NOTES FOUND anywhere in line - NO POINT REMOVING NOTES
         '-------------------------------------------------------------------------------------------------------------
@@ -151,7 +151,7 @@ err_Renamed:                                                    'MSG BOX ERROR
             MsgBox(msgRemoveStaffLine, MsgBoxStyle.Information)
         End If
         Exit Sub
-err_Renamed:                                                    'MSG BOX ERROR
+ErrorInCode:                                                    'MSG BOX ERROR
         MsgBox("error in RemoveLineToolStripMenuItem_Click", MsgBoxStyle.Critical)
     End Sub
 
@@ -166,7 +166,7 @@ err_Renamed:                                                    'MSG BOX ERROR
         'NOTE THAT I USE MANY ERROR HANDLERS IN THIS PROJECT, MAJORITY JUST BREAK OUT OF A WHILE LOOP AND EXIT.
 
 
-        On Error GoTo err_Renamed
+        On Error GoTo ErrorInCode
         '-----------------------------------------------------------------------------------------------------------------
         ' PURPOSE = FIXES FILES THAT WERE CREATED IN VERSIONS PRIOR TO V4
 
@@ -490,7 +490,7 @@ err_Renamed:                                                    'MSG BOX ERROR
 
         Exit Sub
 
-err_Renamed:                                                    'MSG BOX ERROR
+ErrorInCode:                                                    'MSG BOX ERROR
         MsgBox("error in UpgradeTabSheet", MsgBoxStyle.Critical)
 
     End Sub
@@ -503,7 +503,7 @@ err_Renamed:                                                    'MSG BOX ERROR
     ''' </summary>
     Private Sub FindMusic()
 
-        On Error GoTo err_Renamed
+        On Error GoTo ErrorInCode
         '-------------------------------------------------------------------------------------------------------------------
         'PURPOSE = SCANS LINE BY LINE UNTIL MUSIC FOUND
         '-------------------------------------------------------------------------------------------------------------------
@@ -533,7 +533,7 @@ err_Renamed:                                                    'MSG BOX ERROR
         Loop
 
         Exit Sub
-err_Renamed:                                                    'MSG BOX ERROR
+ErrorInCode:                                                    'MSG BOX ERROR
         MsgBox("error in FindMusic", MsgBoxStyle.Critical)
 
     End Sub
@@ -547,7 +547,7 @@ err_Renamed:                                                    'MSG BOX ERROR
     ''' </summary>
     Private Sub GetOpenNote()
         'PURPOSE = GETS THE OPEN NOTE OF EACH STRING FOR THE INSTRUMENT AND NUMBER OF STRINGS
-        On Error GoTo err_Renamed
+        On Error GoTo ErrorInCode
 
 
         Select Case numofstrings
@@ -793,7 +793,7 @@ err_Renamed:                                                    'MSG BOX ERROR
 
         End Select
         Exit Sub
-err_Renamed:                                                    'MSG BOX ERROR
+ErrorInCode:                                                    'MSG BOX ERROR
         MsgBox("error in GetOpenNote", MsgBoxStyle.Critical)
     End Sub
 
@@ -804,12 +804,12 @@ err_Renamed:                                                    'MSG BOX ERROR
     ''' another and the form does not respond meanwhile.
     ''' </summary>
     Private Sub PlayNote()
-        On Error GoTo err_Renamed
+        On Error GoTo ErrorInCode
         'PURPOSE = PLAYS THE CORRECT AUDIO FILE USED FOR ACTUAL TUNE PLAY
         My.Computer.Audio.Play(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\TW\Audio\" & numofstrings & " String " & InstType & "\" & stringopennote & fretnumber & ".wav", AudioPlayMode.WaitToComplete)
         Exit Sub
 
-err_Renamed:                                                    'MSG BOX ERROR
+ErrorInCode:                                                    'MSG BOX ERROR
         MsgBox("Error in PlayNote - Have you copied the TW Folder from the installation files to your documents folder?", MsgBoxStyle.Critical)
     End Sub
 
@@ -817,12 +817,12 @@ err_Renamed:                                                    'MSG BOX ERROR
     ''' Uses the same blocking playback as PlayNote, with one fixed silence file for every rest.
     ''' </summary>
     Private Sub PlayRest()
-        On Error GoTo err_Renamed
+        On Error GoTo ErrorInCode
         'PURPOSE = PLAYS THE SILENCE AUDIO FILE USED FOR RESTS
         My.Computer.Audio.Play(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\TW\Audio\silence1.wav", AudioPlayMode.WaitToComplete)
         Exit Sub
 
-err_Renamed:                                                    'MSG BOX ERROR
+ErrorInCode:                                                    'MSG BOX ERROR
         MsgBox("error in PlayRest", MsgBoxStyle.Critical)
     End Sub
 
@@ -830,7 +830,7 @@ err_Renamed:                                                    'MSG BOX ERROR
     ''' Num is reset first so it is True only after a match with 0 to 9.
     ''' </summary>
     Private Sub CheckA()
-        On Error GoTo err_Renamed
+        On Error GoTo ErrorInCode
 
         'Purpose = checks for valid repeat character
         'digits, R, X and T are allowed, anything else is cleared
@@ -857,7 +857,7 @@ err_Renamed:                                                    'MSG BOX ERROR
 
 
         Exit Sub
-err_Renamed:                                                    'MSG BOX ERROR
+ErrorInCode:                                                    'MSG BOX ERROR
         MsgBox("error in CheckA", MsgBoxStyle.Critical)
     End Sub
 
@@ -865,7 +865,7 @@ err_Renamed:                                                    'MSG BOX ERROR
 
         'COVERS SPACES ENTERED IN REPEAT INPUT BOX
 
-        On Error GoTo err_Renamed
+        On Error GoTo ErrorInCode
 
         Select Case SelectedItem
             Case 0 To 9
@@ -881,7 +881,7 @@ err_Renamed:                                                    'MSG BOX ERROR
         SelectedItem = "-"
 
         Exit Sub
-err_Renamed:                                                    'MSG BOX ERROR
+ErrorInCode:                                                    'MSG BOX ERROR
         MsgBox("error in CheckB", MsgBoxStyle.Critical)
     End Sub
 
@@ -891,7 +891,7 @@ err_Renamed:                                                    'MSG BOX ERROR
     ''' </summary>
     Private Sub btnAltPlay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAltPlay.Click
 
-        On Error GoTo err_Renamed
+        On Error GoTo ErrorInCode
         Dim i As Single
 
         btnAltPlay.Enabled = False
@@ -968,7 +968,7 @@ err_Renamed:                                                    'MSG BOX ERROR
 
         Exit Sub
 
-err_Renamed:                                                    'MSG BOX ERROR
+ErrorInCode:                                                    'MSG BOX ERROR
         MsgBox("error in btnAltPlay_Click", MsgBoxStyle.Critical)
     End Sub
 
