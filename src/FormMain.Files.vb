@@ -137,10 +137,10 @@ ErrorInCode:
     Private Sub NewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewToolStripMenuItem.Click
         On Error GoTo ErrorInCode
         Dim j As Integer
-        Dim px As DialogResult
+        Dim saveChanges As DialogResult
         If ChangeLbl.Text = 1 Then
-            px = MessageBox.Show("Save changes?", "Tab Writer", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
-            If px = Windows.Forms.DialogResult.Yes Then
+            saveChanges = MessageBox.Show("Save changes?", "Tab Writer", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            If saveChanges = Windows.Forms.DialogResult.Yes Then
                 SaveFile()
             End If
         End If
@@ -299,7 +299,7 @@ ErrorInCode:
     Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
         On Error GoTo ErrorInCode
 
-        Dim px As DialogResult
+        Dim saveChanges As DialogResult
         Dim ans As Integer
 
         '-----re-enable Save/Edit menu controls-----
@@ -311,8 +311,8 @@ ErrorInCode:
 
         saveFileName = ""
         If ChangeLbl.Text = 1 Then
-            px = MessageBox.Show("Save changes?", "Tab Writer", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
-            If px = Windows.Forms.DialogResult.Yes Then
+            saveChanges = MessageBox.Show("Save changes?", "Tab Writer", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            If saveChanges = Windows.Forms.DialogResult.Yes Then
                 SaveFile()
                 ' If the user declines, the sheet stays marked changed, though the dialog below
                 ' then loads over it.

@@ -374,10 +374,10 @@ zippy:
     End Sub
 
     ''' <summary>
-    ''' This offset lasts across PrintPage calls, so each page carries on from where the last one
-    ''' stopped.
+    ''' This count of printed characters lasts across PrintPage calls, so each page carries on from
+    ''' where the last one stopped.
     ''' </summary>
-    Dim a As Integer
+    Dim printedChars As Integer
     Private Sub pdoc_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         On Error GoTo zippy
         ' A fixed-width font keeps the columns of the tab aligned on paper as they are on screen.
@@ -406,21 +406,21 @@ zippy:
         linesonpage = lineheight / ffont.Height 'how many lines will fit
         Dim rectprintarea As New RectangleF(leftmargin, topmargin, linewidth, lineheight) 'area to print in
         Dim whichway As New StringFormat(StringFormatFlags.LineLimit) 'limit to what fits in the area
-        ' Mid is 1-based, so a + 1 starts at the first character not yet printed. LineLimit makes
-        ' MeasureString count only whole lines that fit, and charsonpage tells how far this page
-        ' got.
-        e.Graphics.MeasureString(Mid(TabTextBox.Text, a + 1), ffont, New SizeF(linewidth, lineheight), whichway, charsonpage, linesfilled) 'what will actually fit
-        e.Graphics.DrawString(Mid(TabTextBox.Text, a + 1), ffont, Brushes.Black, rectprintarea, whichway) 'print it
+        ' Mid is 1-based, so printedChars + 1 starts at the first character not yet printed.
+        ' LineLimit makes MeasureString count only whole lines that fit, and charsonpage tells how
+        ' far this page got.
+        e.Graphics.MeasureString(Mid(TabTextBox.Text, printedChars + 1), ffont, New SizeF(linewidth, lineheight), whichway, charsonpage, linesfilled) 'what will actually fit
+        e.Graphics.DrawString(Mid(TabTextBox.Text, printedChars + 1), ffont, Brushes.Black, rectprintarea, whichway) 'print it
         ffont.Dispose()
         whichway.Dispose()
-        a += charsonpage 'increment by the amount which was actually printed
-        If a < TabTextBox.Text.Length Then 'print next page? (Text are the documents contents and .length obviously its length)
+        printedChars += charsonpage 'increment by the amount which was actually printed
+        If printedChars < TabTextBox.Text.Length Then 'print next page? (Text are the documents contents and .length obviously its length)
             e.HasMorePages = True
         Else 'otherwise reset
             e.HasMorePages = False
             ' Going back to 0 after the last page lets the next print or preview start at the top
             ' of the tab again.
-            a = 0
+            printedChars = 0
         End If
         Exit Sub
 zippy:
