@@ -104,7 +104,7 @@ ErrorInCode:                                                    'MSG BOX ERROR
 
         Dim BarPosition As Integer = 0
         Dim DashPosition As Integer = 0  'used to check for notes in line
-        Dim NoOfLinesToDelete As Single
+        Dim CrPosition As Single
         Dim i As Integer
         Dim ScanText As String
         Dim CursLoc As Integer = TabTextBox.SelectionStart   'Assign cursor location to a variable
@@ -119,15 +119,15 @@ ErrorInCode:                                                    'MSG BOX ERROR
         ScanText = TabTextBox.SelectedText 'scans text box from start of last line, x amount of chars across to see if line contains music
         TabTextBox.DeselectAll()
 
-        NoOfLinesToDelete = 0                                   'NO OF LINES TO DELETE EITHER 1 OR 2 DEPENDING IF IS A 2ND LINE IN ABOVE LINE
-        ' NoOfLinesToDelete holds the 1-based position of the first CR within the 75 characters
-        ' after the cursor, not a count; it is 0 if there is none.
-        NoOfLinesToDelete = InStr(ScanText, vbCr)               'SELECTION STARTS AT BEGINING OF LASTS LINES LEN GETS CHARACTER NO OF CR SO KNOW IF IS 1ST OR 2ND LINE IN ABOVE LINE/PARAGRAPH
-        If Not NoOfLinesToDelete = 0 Then                       'IF IS 2ND LINE THEN NO OF LINES TO DELETE = 2
+        ' CrPosition is the 1-based position of the first CR within the 75 characters after the
+        ' cursor, or 0 if there is none.
+        CrPosition = 0
+        CrPosition = InStr(ScanText, vbCr)               'SELECTION STARTS AT BEGINING OF LASTS LINES LEN GETS CHARACTER NO OF CR SO KNOW IF IS 1ST OR 2ND LINE IN ABOVE LINE/PARAGRAPH
+        If Not CrPosition = 0 Then
 
             ' Moves the selection back by 76 minus that position. Example: a CR at 10 moves it
             ' back 66 characters.
-            i = 76 - NoOfLinesToDelete
+            i = 76 - CrPosition
             CursLoc = CursLoc - i                               'cursloc set to beginning of ABOVE line
 
             TabTextBox.SelectionStart = CursLoc             'SET SELECTION TO START OF ABOVE LINE ie BEGNING OF PARAGRAPH
@@ -182,14 +182,14 @@ ErrorInCode:                                                    'MSG BOX ERROR
         Dim CurrentText As String
 
         Dim CheckedUpgrade As Boolean = False 'used to only run upgrade once
-        Dim NumberOfBarReinstates As Single = 0  'counts the bar lines found
-        Dim TwoImpasses As Boolean = False   'set when a | is found at the start of a line
+        Dim BarsFound As Single = 0  'counts the bar lines found
+        Dim BarAtLineStart As Boolean = False   'set when a | is found at the start of a line
         Dim LineCounter As Single = 0 'counts the paragraphs whose bars still have to be reinstated
-        Dim LineNumber As Single = 0  'line no = number of strings ie 4 or 6
+        Dim StringCount As Single = 0  'number of strings ie 4 or 6
         Dim DeletingPass As Boolean = False   'used to show when in the 2nd phase of upgrade - deleting lines
         Dim CheckLineAbove As Boolean = False   'set when a bar has been reinstated
         Dim BarReinstate As Single = 0  'position of the next note to copy
-        Dim MM As Single
+        Dim LineStart As Single
 
         TempText = " "
         PreviousText = " "
@@ -243,9 +243,9 @@ ErrorInCode:                                                    'MSG BOX ERROR
             ' A paragraph with a bar in the first column is counted once, when the next line
             ' starting with a space is reached. The second pass runs only if this count is above 0
             ' at the end of text.
-            If TwoImpasses = True And TempText = " " Then
+            If BarAtLineStart = True And TempText = " " Then
                 LineCounter = LineCounter + 1
-                TwoImpasses = False
+                BarAtLineStart = False
             End If
 
             ' After a reinstated paragraph, the next line starting with a space closes it.
@@ -262,10 +262,10 @@ ErrorInCode:                                                    'MSG BOX ERROR
             ' point is taken as the number of strings. Only counts of 4 and 6 are converted; any
             ' other count leaves the number in StringsLbl and CheckedUpgrade False, so the test
             ' repeats.
-            If TempText = " " And CurrentText = " " And Not NumberOfBarReinstates = 0 And Not CheckedUpgrade Then
+            If TempText = " " And CurrentText = " " And Not BarsFound = 0 And Not CheckedUpgrade Then
                 'BARS MUST BE CONVERTED TO WORK WITH PLAY SOFTWARE
-                LineNumber = NumberOfBarReinstates 'reinstates bars necessary depending on whether is guitar or bass
-                StringsLbl.Text = CStr(NumberOfBarReinstates) 'user friendly changes strings lbl to B or G as is done everywhere else
+                StringCount = BarsFound 'reinstates bars necessary depending on whether is guitar or bass
+                StringsLbl.Text = CStr(BarsFound) 'user friendly changes strings lbl to B or G as is done everywhere else
 
                 If StringsLbl.Text = CStr(4) Then 'turns on necessary buttons etc for Bass
                     StringsLbl.Text = "4B"
@@ -298,7 +298,7 @@ ErrorInCode:                                                    'MSG BOX ERROR
                     TwelveToolStripMenuItem2.Checked = False
                     TwelveToolStripMenuItem2.Enabled = False
 
-                    NumberOfBarReinstates = 0
+                    BarsFound = 0
                     CheckedUpgrade = True
 
                 Else
@@ -329,7 +329,7 @@ ErrorInCode:                                                    'MSG BOX ERROR
                         TwelveToolStripMenuItem2.Checked = False
                         TwelveToolStripMenuItem2.Enabled = False
 
-                        NumberOfBarReinstates = 0
+                        BarsFound = 0
                         CheckedUpgrade = True
 
                     End If
@@ -348,28 +348,28 @@ ErrorInCode:                                                    'MSG BOX ERROR
                 TabTextBox.DeselectAll()
 
                 If CurrentText = "|" Then
-                    NumberOfBarReinstates = NumberOfBarReinstates + 1
+                    BarsFound = BarsFound + 1
                 End If
 
                 ' A bar in the first column is overwritten with the contents of FixStaffTextBox.
                 ' This goes through the system clipboard, so whatever the user had copied is
-                ' replaced. MM holds the line start across the paste.
+                ' replaced. LineStart holds the line start across the paste.
                 If TempText = "|" Then
-                    TwoImpasses = True
-                    NumberOfBarReinstates = NumberOfBarReinstates + 1
-                    MM = PositionStart
+                    BarAtLineStart = True
+                    BarsFound = BarsFound + 1
+                    LineStart = PositionStart
                     FixStaffTextBox.SelectAll()
                     FixStaffTextBox.Copy()
                     TabTextBox.SelectionStart = PositionStart
                     TabTextBox.SelectionLength = 1
                     TabTextBox.Paste()
-                    PositionStart = MM
+                    PositionStart = LineStart
                 End If
             Else
                 'reinstates the bars one note at a time depending on the instrument
                 If TempText = "|" Then
-                    MM = PositionStart
-                    If LineNumber = 4 Then  'THIS BLOCK JUST COPYING BASS NOTES LINE BY LINE
+                    LineStart = PositionStart
+                    If StringCount = 4 Then  'THIS BLOCK JUST COPYING BASS NOTES LINE BY LINE
                         CheckLineAbove = True
                         BassNotesTextBox.SelectionStart = BarReinstate
                         BassNotesTextBox.SelectionLength = 1
@@ -378,11 +378,11 @@ ErrorInCode:                                                    'MSG BOX ERROR
                         TabTextBox.SelectionLength = 1
                         TabTextBox.Paste()
 
-                        PositionStart = MM
+                        PositionStart = LineStart
 
                         BarReinstate = BarReinstate + 1
                     Else
-                        If LineNumber = 6 Then
+                        If StringCount = 6 Then
                             CheckLineAbove = True
                             GuitarNotesTextBox.SelectionStart = BarReinstate
                             GuitarNotesTextBox.SelectionLength = 1
@@ -391,7 +391,7 @@ ErrorInCode:                                                    'MSG BOX ERROR
                             TabTextBox.SelectionLength = 1
                             TabTextBox.Paste()
 
-                            PositionStart = MM
+                            PositionStart = LineStart
                             BarReinstate = BarReinstate + 1
                         End If
                     End If
@@ -404,7 +404,7 @@ ErrorInCode:                                                    'MSG BOX ERROR
                 PreviousText = TempText
             End If
 
-            MM = PositionStart    'MM KEEPS TRACK OF THE START OF THE LINE
+            LineStart = PositionStart    'KEEPS TRACK OF THE START OF THE LINE
             TabTextBox.SelectionStart = PositionStart
             ' x becomes the 1-based position of the first CRLF, else of the first CR, within the
             ' next 77 characters, or 77 when neither is found.
@@ -451,14 +451,14 @@ ErrorInCode:                                                    'MSG BOX ERROR
                     TabTextBox.Paste()
                     TabTextBox.DeselectAll()
                 Next v
-                PositionStart = MM
+                PositionStart = LineStart
             Else    'otherwise it deletes everything from 75 onwards up to the line end
 
                 ' A break at 76 or later, or none, means the line is too long, so everything from
                 ' column 75 up to the break is cut. Example: 80 content characters then CR LF puts
                 ' the break at 6 in the read from column 75, so 5 characters go and 75 remain.
                 ' With no break within that read, nothing is cut.
-                PositionStart = MM + 75
+                PositionStart = LineStart + 75
                 TabTextBox.SelectionStart = PositionStart
                 TabTextBox.SelectionLength = 77
                 TempText = TabTextBox.SelectedText
@@ -483,7 +483,7 @@ ErrorInCode:                                                    'MSG BOX ERROR
             ' Every line is taken to be exactly 77 characters, 75 of content plus CR LF, once it
             ' has been padded or trimmed above; a line of any other length shifts every later
             ' read.
-            PositionStart = MM
+            PositionStart = LineStart
             PositionStart = PositionStart + 77
 
         Loop   'LOOP UNTIL END OF FILE
