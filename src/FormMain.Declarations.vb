@@ -24,7 +24,7 @@ Partial Public Class FormMain
 
     'Alternate play
     Dim NumberOfRepeats As Single = 0
-    Dim Repeats As Single = "0"
+    Dim Repeats As Single = 0
     Dim RepeatTest As String = ""
     Dim Num As Boolean = False
     Dim SelectedItem As String = "0"

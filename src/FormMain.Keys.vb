@@ -107,12 +107,10 @@ oops:
                 ' Every shift goes through the clipboard, so whatever the user had copied is
                 ' replaced by s.
                 Clipboard.SetText(s)
-                Dim mystrlen As Integer
-                mystrlen = Len(s)
                 TabTextBox.SelectionStart = A
                 ' Selecting exactly Len(s) characters makes the paste overwrite instead of insert,
                 ' which is what keeps each staff line the same length.
-                TabTextBox.SelectionLength = mystrlen
+                TabTextBox.SelectionLength = Len(s)
                 TabTextBox.Paste()
                 TabTextBox.SelectionStart = A
             End If
@@ -143,7 +141,6 @@ oops:
         Dim cnt As Integer
         Dim ChkString As String
         Dim s As String
-        Dim Mystrlen As Integer
         Dim T As Integer
         Dim AddOne As Integer
         Dim cr As Integer
@@ -220,9 +217,8 @@ oops:
                             s = " " & s
                         End If
                         Clipboard.SetText(s)
-                        Mystrlen = Len(s)
                         TabTextBox.SelectionStart = A - 1
-                        TabTextBox.SelectionLength = Mystrlen
+                        TabTextBox.SelectionLength = Len(s)
                         TabTextBox.Paste()
                         TabTextBox.SelectionStart = A
                         Exit Select   'Handle the normal moving to the right 
@@ -315,9 +311,8 @@ oops:
                         s = s & " "
                     End If
                     Clipboard.SetText(s)
-                    Mystrlen = Len(s)
                     TabTextBox.SelectionStart = A - 1
-                    TabTextBox.SelectionLength = Mystrlen
+                    TabTextBox.SelectionLength = Len(s)
                     TabTextBox.Paste()
                     TabTextBox.SelectionStart = A - 1
                     Exit Select  'Handle backspace left movement  

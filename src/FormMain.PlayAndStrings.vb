@@ -87,9 +87,8 @@ Partial Public Class FormMain
                 Application.DoEvents()
 
                 If StopPlaying = 1 Then
-                    ' CBool("1") yields True. A stopped run exits here without moving
-                    ' CursorLocation.
-                    PositionEnd = CBool("1")
+                    ' A stopped run exits here without moving CursorLocation.
+                    PositionEnd = True
                     Exit Sub
                 End If
 
@@ -479,7 +478,6 @@ Err_TwelveToolStripMenuItem2_Click:
 
         Dim barPos As Integer = 0
         Dim dashPos As Integer = 0
-        Dim isNumber As Boolean = False
         Dim inputText As String = ""
 
         inputText = InputBox("Enter the Number of Blank Lines to Add")
@@ -488,8 +486,7 @@ Err_TwelveToolStripMenuItem2_Click:
             Exit Sub
         End If
 
-        isNumber = IsNumeric(inputText)
-        If isNumber Then
+        If IsNumeric(inputText) Then
             Dim returnPos As Single
             Dim count As Integer
             Dim lineText As String

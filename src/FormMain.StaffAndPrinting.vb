@@ -14,8 +14,6 @@ Partial Public Class FormMain
 
             Dim SearchChar As String
 
-            Dim StrSearchChar As String
-
             SearchChar = StringsLbl.Text
 
             ' LSet keeps only the first character of the label, so a label starting with 6 gives
@@ -24,9 +22,7 @@ Partial Public Class FormMain
 
             Dim SingChar As Single
 
-            StrSearchChar = SearchChar
-
-            If StrSearchChar = "X" Then
+            If SearchChar = "X" Then
                 SingChar = 12.0
             Else
                 ' A first character that is neither a digit nor X makes CSng fail, and the error
@@ -295,15 +291,12 @@ zippy:
         PipeTxtBox.Copy()
         Dim SearchChar As String
 
-        Dim StrSearchChar As String
         'get the strings number
         SearchChar = StringsLbl.Text
 
         SearchChar = LSet(SearchChar, 1)
-        'set the strings number
-        StrSearchChar = SearchChar
 
-        If StrSearchChar = "X" Then
+        If SearchChar = "X" Then
             SingChar = 12.0
         Else
             SingChar = CSng(SearchChar)

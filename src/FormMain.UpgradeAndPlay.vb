@@ -55,7 +55,7 @@ Partial Public Class FormMain
             ' characters) becomes "C:\Tabs\song". A name shorter than four characters makes the
             ' length negative and goes to the error handler.
             LoopCounter = Len(FileTitle) - 4    'takes off the .tw4 from end of file name
-            FileTitle = (Strings.Left(FileTitle, LoopCounter))
+            FileTitle = Strings.Left(FileTitle, LoopCounter)
 
             Dim x As Integer
             x = 0
@@ -67,7 +67,7 @@ Partial Public Class FormMain
                 ' "C:\Tabs\song" has x = 3, leaving "Tabs\song", then x = 5, leaving "song".
                 Do
                     LoopCounter = Len(FileTitle) - x
-                    FileTitle = (Strings.Right(FileTitle, LoopCounter))   'removes the path
+                    FileTitle = Strings.Right(FileTitle, LoopCounter)   'removes the path
 
                     x = 0
                     x = InStr(FileTitle, IO.Path.DirectorySeparatorChar)
@@ -267,7 +267,7 @@ ErrorInCode:                                                    'MSG BOX ERROR
                 StringCount = BarsFound 'reinstates bars necessary depending on whether is guitar or bass
                 StringsLbl.Text = CStr(BarsFound) 'user friendly changes strings lbl to B or G as is done everywhere else
 
-                If StringsLbl.Text = CStr(4) Then 'turns on necessary buttons etc for Bass
+                If StringsLbl.Text = "4" Then 'turns on necessary buttons etc for Bass
                     StringsLbl.Text = "4B"
                     StringNumTextBox.Text = "4B"
                     InstType = "B"
@@ -302,7 +302,7 @@ ErrorInCode:                                                    'MSG BOX ERROR
                     CheckedUpgrade = True
 
                 Else
-                    If StringsLbl.Text = CStr(6) Then 'turns on necessary buttons etc for guitar
+                    If StringsLbl.Text = "6" Then 'turns on necessary buttons etc for guitar
                         StringsLbl.Text = "6G"
                         StringNumTextBox.Text = "6G"
                         InstType = "G"
