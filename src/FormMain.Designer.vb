@@ -14,18 +14,18 @@ Partial Class FormMain
         Me.OpenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SaveToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SaveAsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.PrintPreviewToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.PageSetupToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.PrintToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ExitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.EditToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SelectAllToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CopyToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AddScaleToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.AddScaleToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AddMeasureToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.RemoveTablatureDividerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AddWhiteSpaceToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.RemoveLineToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.SetupToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.StringsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.BassToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.FourToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.FiveToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
@@ -91,7 +91,7 @@ Partial Class FormMain
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.EditToolStripMenuItem, Me.SetupToolStripMenuItem, Me.HelpToolStripMenuItem})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.EditToolStripMenuItem, Me.StringsToolStripMenuItem, Me.HelpToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(576, 24)
@@ -100,7 +100,7 @@ Partial Class FormMain
         '
         'FileToolStripMenuItem
         '
-        Me.FileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewToolStripMenuItem, Me.OpenToolStripMenuItem, Me.SaveToolStripMenuItem, Me.SaveAsToolStripMenuItem, Me.PrintPreviewToolStripMenuItem, Me.PrintToolStripMenuItem, Me.ExitToolStripMenuItem})
+        Me.FileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewToolStripMenuItem, Me.OpenToolStripMenuItem, Me.SaveToolStripMenuItem, Me.SaveAsToolStripMenuItem, Me.PageSetupToolStripMenuItem, Me.PrintToolStripMenuItem, Me.ExitToolStripMenuItem})
         Me.FileToolStripMenuItem.Name = "FileToolStripMenuItem"
         Me.FileToolStripMenuItem.Size = New System.Drawing.Size(37, 20)
         Me.FileToolStripMenuItem.Text = "File"
@@ -129,11 +129,11 @@ Partial Class FormMain
         Me.SaveAsToolStripMenuItem.Size = New System.Drawing.Size(133, 22)
         Me.SaveAsToolStripMenuItem.Text = "Save As"
         '
-        'PrintPreviewToolStripMenuItem
+        'PageSetupToolStripMenuItem
         '
-        Me.PrintPreviewToolStripMenuItem.Name = "PrintPreviewToolStripMenuItem"
-        Me.PrintPreviewToolStripMenuItem.Size = New System.Drawing.Size(133, 22)
-        Me.PrintPreviewToolStripMenuItem.Text = "Page Setup"
+        Me.PageSetupToolStripMenuItem.Name = "PageSetupToolStripMenuItem"
+        Me.PageSetupToolStripMenuItem.Size = New System.Drawing.Size(133, 22)
+        Me.PageSetupToolStripMenuItem.Text = "Page Setup"
         '
         'PrintToolStripMenuItem
         '
@@ -149,7 +149,7 @@ Partial Class FormMain
         '
         'EditToolStripMenuItem
         '
-        Me.EditToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SelectAllToolStripMenuItem, Me.CopyToolStripMenuItem, Me.AddScaleToolStripMenuItem1, Me.AddScaleToolStripMenuItem, Me.RemoveTablatureDividerToolStripMenuItem, Me.AddWhiteSpaceToolStripMenuItem, Me.RemoveLineToolStripMenuItem})
+        Me.EditToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SelectAllToolStripMenuItem, Me.CopyToolStripMenuItem, Me.AddScaleToolStripMenuItem1, Me.AddMeasureToolStripMenuItem, Me.RemoveTablatureDividerToolStripMenuItem, Me.AddWhiteSpaceToolStripMenuItem, Me.RemoveLineToolStripMenuItem})
         Me.EditToolStripMenuItem.Name = "EditToolStripMenuItem"
         Me.EditToolStripMenuItem.Size = New System.Drawing.Size(39, 20)
         Me.EditToolStripMenuItem.Text = "Edit"
@@ -172,11 +172,11 @@ Partial Class FormMain
         Me.AddScaleToolStripMenuItem1.Size = New System.Drawing.Size(188, 22)
         Me.AddScaleToolStripMenuItem1.Text = "Add Tablature Staff"
         '
-        'AddScaleToolStripMenuItem
+        'AddMeasureToolStripMenuItem
         '
-        Me.AddScaleToolStripMenuItem.Name = "AddScaleToolStripMenuItem"
-        Me.AddScaleToolStripMenuItem.Size = New System.Drawing.Size(188, 22)
-        Me.AddScaleToolStripMenuItem.Text = "Add Tablature Divider"
+        Me.AddMeasureToolStripMenuItem.Name = "AddMeasureToolStripMenuItem"
+        Me.AddMeasureToolStripMenuItem.Size = New System.Drawing.Size(188, 22)
+        Me.AddMeasureToolStripMenuItem.Text = "Add Tablature Divider"
         '
         'RemoveTablatureDividerToolStripMenuItem
         '
@@ -196,12 +196,12 @@ Partial Class FormMain
         Me.RemoveLineToolStripMenuItem.Size = New System.Drawing.Size(188, 22)
         Me.RemoveLineToolStripMenuItem.Text = "Remove Line"
         '
-        'SetupToolStripMenuItem
+        'StringsToolStripMenuItem
         '
-        Me.SetupToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BassToolStripMenuItem, Me.GuitarToolStripMenuItem})
-        Me.SetupToolStripMenuItem.Name = "SetupToolStripMenuItem"
-        Me.SetupToolStripMenuItem.Size = New System.Drawing.Size(55, 20)
-        Me.SetupToolStripMenuItem.Text = "Strings"
+        Me.StringsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BassToolStripMenuItem, Me.GuitarToolStripMenuItem})
+        Me.StringsToolStripMenuItem.Name = "StringsToolStripMenuItem"
+        Me.StringsToolStripMenuItem.Size = New System.Drawing.Size(55, 20)
+        Me.StringsToolStripMenuItem.Text = "Strings"
         '
         'BassToolStripMenuItem
         '

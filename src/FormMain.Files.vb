@@ -150,7 +150,7 @@ ErrorInCode:
         SaveToolStripMenuItem.Enabled = True
         SaveAsToolStripMenuItem.Enabled = True
         EditToolStripMenuItem.Enabled = True
-        SetupToolStripMenuItem.Enabled = True
+        StringsToolStripMenuItem.Enabled = True
 
         ' With all text selected, the first paste replaces the sheet with the blank template and
         ' the next four append to it. A new sheet is five copies of SpaceTextBox's text.
@@ -307,7 +307,7 @@ ErrorInCode:
         SaveToolStripMenuItem.Enabled = True
         SaveAsToolStripMenuItem.Enabled = True
         EditToolStripMenuItem.Enabled = True
-        SetupToolStripMenuItem.Enabled = True
+        StringsToolStripMenuItem.Enabled = True
 
         saveFileName = ""
         If ChangeLbl.Text = 1 Then
@@ -678,7 +678,7 @@ ErrorInCode:
                 SaveToolStripMenuItem.Enabled = False
                 SaveAsToolStripMenuItem.Enabled = False
                 EditToolStripMenuItem.Enabled = False
-                SetupToolStripMenuItem.Enabled = False
+                StringsToolStripMenuItem.Enabled = False
             Else : Me.Text = "Tab Writer - New Tab Writer File" : TabTextBox.Clear() : FileNameLbl.Text = "" : ChangeLbl.Text = "0" : Exit Sub
             End If
             TabTextBox.SelectionStart = 77

@@ -266,7 +266,7 @@ zippy:
         Exit Sub
     End Sub
 
-    Private Sub AddMeasureToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddScaleToolStripMenuItem.Click
+    Private Sub AddMeasureToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddMeasureToolStripMenuItem.Click
         On Error GoTo zippy
 
         Dim SingChar As Single
@@ -355,7 +355,7 @@ zippy:
             .PageSettings = PrintDocument1.DefaultPageSettings
         End With
         ' The print dialog uses whatever page settings PrintDocument1 already holds. They change
-        ' only when the page setup dialog is confirmed from the preview menu item.
+        ' only when the page setup dialog is confirmed from File > Page Setup.
         PrintDialog1.Document = PrintDocument1
         If PrintDialog1.ShowDialog = DialogResult.OK Then
             PrintDocument1.Print()
@@ -421,7 +421,7 @@ zippy:
         Exit Sub
     End Sub
 
-    Private Sub PrintPreviewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintPreviewToolStripMenuItem.Click
+    Private Sub PrintPreviewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PageSetupToolStripMenuItem.Click
         On Error GoTo zippy
         With PageSetupDialog1
             .Document = PrintDocument1

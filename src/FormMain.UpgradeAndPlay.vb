@@ -897,7 +897,7 @@ ErrorInCode:                                                    'MSG BOX ERROR
         btnAltPlay.Enabled = False
         FileToolStripMenuItem.Enabled = False
         EditToolStripMenuItem.Enabled = False
-        SetupToolStripMenuItem.Enabled = False
+        StringsToolStripMenuItem.Enabled = False
         HelpToolStripMenuItem.Enabled = False
 
         PositionEnd = False
@@ -953,7 +953,7 @@ ErrorInCode:                                                    'MSG BOX ERROR
                 btnAltPlay.Enabled = True
                 FileToolStripMenuItem.Enabled = True
                 EditToolStripMenuItem.Enabled = True
-                SetupToolStripMenuItem.Enabled = True
+                StringsToolStripMenuItem.Enabled = True
                 HelpToolStripMenuItem.Enabled = True
 
                 Exit Sub

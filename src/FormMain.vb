@@ -24,17 +24,17 @@ Partial Public Class FormMain
     Friend WithEvents SaveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FourStringBTextBox As System.Windows.Forms.TextBox
     Friend WithEvents EditToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents AddScaleToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddMeasureToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AddScaleToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PipeTxtBox As System.Windows.Forms.TextBox
-    Friend WithEvents SetupToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StringsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents StringsLbl As System.Windows.Forms.Label
     Friend WithEvents SixStringGTextBox As System.Windows.Forms.TextBox
     Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
     Friend WithEvents PrintToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PageSetupDialog1 As System.Windows.Forms.PageSetupDialog
     Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
-    Friend WithEvents PrintPreviewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PageSetupToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
     Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -94,7 +94,7 @@ Public Class FileTests
                 Dim file As String = UiHelper.OpenUnknownFile(f, "not a sheet" & vbCrLf, "OK")
                 Assert.Equal("not a sheet" & vbCrLf, f.TabTextBox.Text)
                 Assert.Equal("Tab Writer - " & Path.GetFileNameWithoutExtension(file) & " (Read Only)", f.Text)
-                Assert.All({f.SaveToolStripMenuItem, f.SaveAsToolStripMenuItem, f.EditToolStripMenuItem, f.SetupToolStripMenuItem},
+                Assert.All({f.SaveToolStripMenuItem, f.SaveAsToolStripMenuItem, f.EditToolStripMenuItem, f.StringsToolStripMenuItem},
                            Sub(item) Assert.False(item.Enabled))
                 Assert.Equal({"Unknown tablature has been loaded, select OK to open the tablature in read only mode"}, UiHelper.Messages)
             End Sub)

@@ -13,7 +13,7 @@ Public Class PrintTests
                         UiHelper.Field(setup, "radio_landscape").Checked = True
                         UiHelper.Field(setup, "button_ok").PerformClick()
                     End Sub)
-                f.PrintPreviewToolStripMenuItem.PerformClick()
+                f.PageSetupToolStripMenuItem.PerformClick()
                 Assert.True(f.PrintDocument1.DefaultPageSettings.Landscape)
                 Dim pages As New List(Of Boolean)
                 AddHandler f.PrintDocument1.PrintPage, Sub(sender, e) pages.Add(e.PageSettings.Landscape)

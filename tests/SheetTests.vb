@@ -103,11 +103,11 @@ Public Class SheetTests
                 Dim plain As String = f.TabTextBox.Text
                 f.TabTextBox.Select(6 * 77 + 30, 0)
                 UiHelper.Answer("OK")
-                f.AddScaleToolStripMenuItem.PerformClick()
+                f.AddMeasureToolStripMenuItem.PerformClick()
                 Assert.Equal({"Place the cursor on the top line of the staff you want to add the divider to"}, UiHelper.Messages)
                 Assert.Equal(plain, f.TabTextBox.Text)
                 f.TabTextBox.Select(5 * 77 + 30, 0)
-                f.AddScaleToolStripMenuItem.PerformClick()
+                f.AddMeasureToolStripMenuItem.PerformClick()
                 Dim divided As String = plain
                 For r As Integer = 5 To 10
                     divided = divided.Remove(r * 77 + 30, 1).Insert(r * 77 + 30, "|")

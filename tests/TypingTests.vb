@@ -22,7 +22,7 @@ Public Class TypingTests
             Sub(f)
                 UiHelper.AddSixStringStaff(f)
                 f.TabTextBox.Select(5 * 77 + 20, 0)
-                f.AddScaleToolStripMenuItem.PerformClick()
+                f.AddMeasureToolStripMenuItem.PerformClick()
                 f.TabTextBox.Select(5 * 77 + 10, 0)
                 UiHelper.Press(f.TabTextBox, Keys.D5, "5"c)
                 Dim typed As String = Row(f, 5)
