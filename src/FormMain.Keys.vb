@@ -398,7 +398,7 @@ Type1:
         End If
         Dim ii As Integer
         ii = Len(FileTitle)
-        ' Drops the last four characters, so "C:\Tabs\song.tab" becomes "C:\Tabs\song".
+        ' Drops the last four characters, so "C:\Tabs\song.twf" becomes "C:\Tabs\song".
         ii = ii - 4
         FileTitle = Strings.Left(FileTitle, ii)
         ' This reuses the form-level T1, not the locals of the key handlers.

@@ -51,10 +51,10 @@ Partial Public Class FormMain
         Else
             FileTitle = REALTITLE
 
-            ' Drops the last four characters, the extension. Example: "C:\Tabs\song.tw4" (16
+            ' Drops the last four characters, the extension. Example: "C:\Tabs\song.twf" (16
             ' characters) becomes "C:\Tabs\song". A name shorter than four characters makes the
             ' length negative and goes to the error handler.
-            LoopCounter = Len(FileTitle) - 4    'takes off the .tw4 from end of file name
+            LoopCounter = Len(FileTitle) - 4    'takes off the .twf from end of file name
             FileTitle = Strings.Left(FileTitle, LoopCounter)
 
             Dim x As Integer
