@@ -14,7 +14,6 @@ oops:
         'Checks keydown event for backspace action
         On Error GoTo oops
         Dim A As Single
-        Dim A1 As Single
         Dim ChkString As String
         Dim s As String
         Dim T As Integer
@@ -137,8 +136,6 @@ oops:
         'by using the keypress sub routine to set handled to true when the control key has paused on the windows keydown sub and set the cursor back to where it should be to prevent movement
         On Error GoTo oops
         Dim A As Single
-        Dim A1 As Single
-        Dim cnt As Integer
         Dim ChkString As String
         Dim s As String
         Dim T As Integer
@@ -167,7 +164,6 @@ oops:
                     ChkString = TabTextBox.SelectedText
                     TabTextBox.DeselectAll()
                     TabTextBox.SelectionStart = A
-                    cnt = 0
                     cr = 0
                     cr = InStr(ChkString, Chr(13))
                     ' Near the line end nothing is inserted. The cursor moves on cr - 73 places,
@@ -192,7 +188,6 @@ oops:
                         TabTextBox.DeselectAll()
                         TabTextBox.SelectionStart = A - 1
                         Dim T1 As Integer
-                        cnt = 0
                         T1 = 0
                         cr = 0
                         cr = InStr(ChkString, Chr(13))
@@ -263,7 +258,6 @@ oops:
                 TabTextBox.DeselectAll()
                 TabTextBox.SelectionStart = A
                 Dim cr5 As Integer
-                cnt = 0
                 cr5 = 0
                 cr5 = InStr(ChkString, Chr(13))
                 ' cr5 = 73 leaves the cursor in place and larger values move it right by cr5 - 73.
@@ -288,7 +282,6 @@ oops:
                     TabTextBox.SelectionStart = A
                     cr = 0
                     Dim T1 As Integer
-                    cnt = 0
                     T1 = 0
                     cr = InStr(ChkString, Chr(13))
                     T1 = InStr(ChkString, "|")
@@ -338,7 +331,6 @@ oops:
                 TabTextBox.DeselectAll()
                 TabTextBox.SelectionStart = A
                 Dim cr6 As Integer
-                cnt = 0
                 cr6 = 0
                 cr6 = InStr(ChkString, Chr(13))
                 ' Past this point the key is swallowed and the cursor moves on cr6 - 73 places.

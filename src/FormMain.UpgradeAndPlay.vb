@@ -892,7 +892,6 @@ ErrorInCode:                                                    'MSG BOX ERROR
     Private Sub btnAltPlay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAltPlay.Click
 
         On Error GoTo ErrorInCode
-        Dim i As Single
 
         btnAltPlay.Enabled = False
         FileToolStripMenuItem.Enabled = False
@@ -963,7 +962,6 @@ ErrorInCode:                                                    'MSG BOX ERROR
             End If
 
             PositionStart = MovingZ
-            i = 1
         Loop
 
         Exit Sub
